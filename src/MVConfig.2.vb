@@ -1,0 +1,4 @@
+Partial Public Class MVConfig
+    Inherits System.Windows.Forms.Form
+
+End Class
