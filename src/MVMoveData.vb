@@ -272,13 +272,13 @@ Module MVMoveData
                             ' and its input at j+34. Each value is stored both as text and as the
                             ' 4 bytes of a Single.
                             ActiveData(j + i + 32).StrValue = CStr(oRange.Value)
-                            ActiveData(j + i + 32).ByteValue() = BitConverter.GetBytes(CType(oRange.Value, Single))
+                            ActiveData(j + i + 32).ByteValue = BitConverter.GetBytes(CType(oRange.Value, Single))
                             oRange = CType(oSheet.Cells(RateStartRow, 3), Excel.Range)
                             MVConfig.dgvPrimaryScale.Rows(i).Cells(1).Value = oRange.Value
                             CVal = CType(MVConfig.dgvPrimaryScale.Rows(i).Cells(1).Value, Single)
                             ScaleDisplay = CStr(MVConfig.dgvPrimaryScale.Rows(i).Cells(1).Value)
                             ActiveData(j + i).StrValue = CStr(oRange.Value)
-                            ActiveData(j + i).ByteValue() = BitConverter.GetBytes(CType(oRange.Value, Single))
+                            ActiveData(j + i).ByteValue = BitConverter.GetBytes(CType(oRange.Value, Single))
                             ScaleDisplay = CStr(MVConfig.dgvPrimaryScale.Rows(0).Cells(1).Value)
                             ScaleDisplay = CStr(MVConfig.dgvPrimaryScale.Rows(0).Cells(1).Value)
 
@@ -287,11 +287,11 @@ Module MVMoveData
                             oRange = CType(oSheet.Cells(RateStartRow, 2), Excel.Range)
                             MVConfig.dgvPriVScale.Rows(i).Cells(0).Value = CStr(oRange.Value)
                             ActiveData(j + i + 32).StrValue = CStr(oRange.Value)
-                            ActiveData(j + i + 32).ByteValue() = BitConverter.GetBytes(CType(oRange.Value, Single))
+                            ActiveData(j + i + 32).ByteValue = BitConverter.GetBytes(CType(oRange.Value, Single))
                             oRange = CType(oSheet.Cells(RateStartRow, 3), Excel.Range)
                             MVConfig.dgvPriVScale.Rows(i).Cells(1).Value = CStr(oRange.Value)
                             ActiveData(j + i).StrValue = CStr(oRange.Value)
-                            ActiveData(j + i).ByteValue() = BitConverter.GetBytes(CType(oRange.Value, Single))
+                            ActiveData(j + i).ByteValue = BitConverter.GetBytes(CType(oRange.Value, Single))
                         End If
 
                         i = i + 1
@@ -428,22 +428,22 @@ Module MVMoveData
                                     ' inputs at pv2_scale+8 onwards, and a Channel B table of 32
                                     ' points keeps them at pv2_scale+32 onwards.
                                     ActiveData(pv2_scale + i + num_file_points).StrValue = CStr(oRange.Value)
-                                    ActiveData(pv2_scale + i + num_file_points).ByteValue() = BitConverter.GetBytes(CType(oRange.Value, Single))
+                                    ActiveData(pv2_scale + i + num_file_points).ByteValue = BitConverter.GetBytes(CType(oRange.Value, Single))
                                     oRange = CType(oSheet.Cells(RateStartRow, 3), Excel.Range)
                                     MVConfig.dgvPV2Scale.Rows(i).Cells(1).Value = oRange.Value
                                     ActiveData(pv2_scale + i).StrValue = CStr(oRange.Value)
-                                    ActiveData(pv2_scale + i).ByteValue() = BitConverter.GetBytes(CType(oRange.Value, Single))
+                                    ActiveData(pv2_scale + i).ByteValue = BitConverter.GetBytes(CType(oRange.Value, Single))
 
                                 Else
                                     MVConfig.dgvPV2VScale.Rows(i).HeaderCell.Value = oRange.Value
                                     oRange = CType(oSheet.Cells(RateStartRow, 2), Excel.Range)
                                     MVConfig.dgvPV2VScale.Rows(i).Cells(0).Value = oRange.Value
                                     ActiveData(pv2_scale + i + num_file_points).StrValue = CStr(oRange.Value)
-                                    ActiveData(pv2_scale + i + num_file_points).ByteValue() = BitConverter.GetBytes(CType(oRange.Value, Single))
+                                    ActiveData(pv2_scale + i + num_file_points).ByteValue = BitConverter.GetBytes(CType(oRange.Value, Single))
                                     oRange = CType(oSheet.Cells(RateStartRow, 3), Excel.Range)
                                     MVConfig.dgvPV2VScale.Rows(i).Cells(1).Value = oRange.Value
                                     ActiveData(pv2_scale + i).StrValue = CStr(oRange.Value)
-                                    ActiveData(pv2_scale + i).ByteValue() = BitConverter.GetBytes(CType(oRange.Value, Single))
+                                    ActiveData(pv2_scale + i).ByteValue = BitConverter.GetBytes(CType(oRange.Value, Single))
                                 End If
 
                                 i = i + 1
@@ -679,10 +679,9 @@ Module MVMoveData
         Dim ExcelVers As String
 
         Try
-            ' With throwOnError set to True this throws when the Excel.Application ProgID is not
-            ' registered. That is reported as Excel not being installed, before any COM object is
-            ' created.
-            System.Type.GetTypeFromProgID("Excel.Application", True)
+            ' This throws when no Excel.Application class can be created. That is reported as
+            ' Excel not being installed.
+            CreateObject("Excel.Application")
         Catch ex As Exception
             FileStr = ex.Message
             frmActStat.action_status("Excel is not installed", 0)
@@ -1820,7 +1819,7 @@ Module MVMoveData
                                             ' Prints the first two bytes as an Int16 in the
                                             ' machine's byte order. On Windows PCs that is
                                             ' little-endian, so bytes &H2C, &H01 print "300".
-                                            Val_str = Val_str & CStr(BitConverter.ToInt16(ActiveData(reg).ByteValue(), 0)) & " "
+                                            Val_str = Val_str & CStr(BitConverter.ToInt16(ActiveData(reg).ByteValue, 0)) & " "
 
                                         End If
 
@@ -1872,7 +1871,7 @@ Module MVMoveData
 
                                             ' Prints the first four bytes as a Single, in the same
                                             ' byte order as the integer case.
-                                            Val_str = Val_str & CStr(BitConverter.ToSingle(ActiveData(reg).ByteValue(), 0)) & " "
+                                            Val_str = Val_str & CStr(BitConverter.ToSingle(ActiveData(reg).ByteValue, 0)) & " "
 
                                         End If
 

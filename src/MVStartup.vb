@@ -1007,8 +1007,8 @@ Public Class MVStartup
 
     End Sub
     ''' <summary>
-    ''' Each font is registered twice: in the returned PrivateFontCollection and with GDI through
-    ''' AddFontMemResourceEx.
+    ''' Each font is registered twice: in the returned PrivateFontCollection and, where Gdi32.dll
+    ''' exists, with GDI through AddFontMemResourceEx.
     ''' </summary>
     Public Function GetFont(ByVal FontResource() As String) As System.Drawing.Text.PrivateFontCollection
         Dim MyAsssembly As String = System.Reflection.Assembly.GetExecutingAssembly.GetName.Name.ToString
@@ -1031,7 +1031,11 @@ Public Class MVStartup
             Result.AddMemoryFont(fontPtr, data.Length)
             ' n is passed ByRef and receives the number of fonts GDI added.
             Dim n As Integer = 1
-            AddFontMemResourceEx(fontPtr, data.Length, 0, n)
+            Try
+                AddFontMemResourceEx(fontPtr, data.Length, 0, n)
+            Catch ex As DllNotFoundException
+                ' No Gdi32.dll off Windows: the font stays in the PrivateFontCollection only.
+            End Try
             System.Runtime.InteropServices.Marshal.FreeHGlobal(fontPtr)
         Next
         Return Result

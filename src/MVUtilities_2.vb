@@ -1607,11 +1607,11 @@ CompareStartStop:
             '               find the relay whose preclose value is currently being addressed
             '               connect it with the corresponding RATEDP or TOTALDP
             tstInd = locIndex - MVUtilities.get_dataframe_index("Preclose R2") + 1
-            If MVConfig.cboRelAssign(tstInd).Text = "Grand Total" Then
+            If MVUtilities.cboRelAssign(tstInd).Text = "Grand Total" Then
                 tststr = "GTotalDP"
                 tstInd = get_dataframe_index(tststr)
                 workDP = ActiveData(tstInd).ByteValue(0)
-            ElseIf MVConfig.cboRelAssign(tstInd).Text = "Total" Then
+            ElseIf MVUtilities.cboRelAssign(tstInd).Text = "Total" Then
                 tststr = "TotalDP"
                 tstInd = get_dataframe_index(tststr)
                 workDP = ActiveData(tstInd).ByteValue(0)

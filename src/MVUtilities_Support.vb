@@ -36,6 +36,12 @@ Partial Module MVUtilities
         MPW_RGTOTAL
     End Enum
 
+    Public Enum FUNC_SETTINGS_TYPES
+        FILTERING = 0
+        SAMPLING = 1
+        CALIBRATION = 2
+    End Enum
+
 
     Public Enum METER_MODEL
         MM_PD6000 = 6000
