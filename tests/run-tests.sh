@@ -1,0 +1,12 @@
+#!/bin/bash
+# Runs the test suite (built with: dotnet build tests/Tests.vbproj -c <config>) under Mono and Xvfb.
+set -uo pipefail
+config="${1:-Debug}"
+cd "$(dirname "$0")/bin/$config/net48"
+export MONO_IOMAP=all
+xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe Tests.dll -parallel none -xml results.xml | tee output.txt
+rc=${PIPESTATUS[0]}
+total=$(grep -o 'total="[0-9]*"' results.xml | head -1 | grep -o '[0-9]*')
+failed=$(grep -o 'failed="[0-9]*"' results.xml | head -1 | grep -o '[0-9]*')
+echo "$((${total:-0} - ${failed:-0})) passed, ${failed:-0} failed"
+exit $rc
