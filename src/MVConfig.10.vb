@@ -324,7 +324,7 @@ Partial Public Class MVConfig
         txtFactor.Select(j, 0)
     End Sub
 
-    Private Sub radSelScaleMode_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub radSelScaleMode_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles radSelScaleMode.CheckedChanged
         If radSelScaleMode.Checked Then
             If Not NoControlFix Then
                 Dim i As Integer
@@ -346,7 +346,7 @@ Partial Public Class MVConfig
         End If
     End Sub
 
-    Private Sub radSelKFactMode_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub radSelKFactMode_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles radSelKFactMode.CheckedChanged
         If radSelKFactMode.Checked Then
             If Not NoControlFix Then
                 Dim i As Integer

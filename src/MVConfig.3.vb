@@ -108,7 +108,7 @@ Partial Public Class MVConfig
         ttpConfig.SetToolTip(butExcelImport, "Import your linearization table from Excel")
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
         ' The flag is set before the serial screen is built, so further clicks do nothing while it
         ' stays True.
         If Not (MVUtilities.CommCheckisOpen) Then
@@ -135,7 +135,7 @@ Partial Public Class MVConfig
         End If
     End Sub
 
-    Private Sub ReadConfigFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReadConfigFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReadConfigFileToolStripMenuItem.Click
         Dim InFilePath As String
         Dim index As Integer
         Dim index2 As Integer
@@ -230,7 +230,7 @@ Partial Public Class MVConfig
         End If
     End Sub
 
-    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         ' End stops the process immediately without form closing events, so the startup state must
         ' be written before it.
         FileOpen(4, Application.StartupPath & "\MVStartup.bin", OpenMode.Binary)
@@ -239,7 +239,7 @@ Partial Public Class MVConfig
         End
     End Sub
 
-    Public Sub butGetMeterData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub butGetMeterData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butGetMeterData.Click
         Dim errloc As String
         Dim chk As Integer
         If SerialSupport.test_port() = False Then
@@ -306,7 +306,7 @@ Partial Public Class MVConfig
         End If
     End Sub
 
-    Private Sub butSendMeterData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butSendMeterData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butSendMeterData.Click
         Dim errloc As String
         Dim chk As Integer
         Dim jpw As Integer
@@ -403,7 +403,7 @@ Partial Public Class MVConfig
     ''' <summary>
     ''' Same save-and-quit sequence as ExitToolStripMenuItem_Click. Keep the two identical.
     ''' </summary>
-    Private Sub butExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butExit.Click
         FileOpen(4, Application.StartupPath & "\MVStartup.bin", OpenMode.Binary)
         FilePut(4, MVStartupState)
         FileClose(4)
@@ -426,7 +426,7 @@ Partial Public Class MVConfig
         Me.Icon = MeterIcon
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
 
         Dim chk As Boolean
         chk = True
@@ -444,7 +444,7 @@ Partial Public Class MVConfig
         End If
     End Sub
 
-    Private Sub MenuStrip1_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub MenuStrip1_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles MenuStrip1.ItemClicked
 
     End Sub
 

@@ -3,7 +3,7 @@ Option Explicit On
 Partial Public Class MVConfig
 	Inherits System.Windows.Forms.Form
 
-    Private Sub SaveConfigurationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SaveConfigurationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveConfigurationToolStripMenuItem.Click
 
         'init file save dialogue
         MVStartup.SaveFileDialog1.Title = "Save Meter Config File"
@@ -73,7 +73,7 @@ Partial Public Class MVConfig
         MVStartupState.LastFile = MVStartup.SaveFileDialog1.FileName
     End Sub
 
-    Private Sub LoadDefaultsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LoadDefaultsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadDefaultsToolStripMenuItem.Click
 
         picLogo.Focus()
 
@@ -147,7 +147,7 @@ Partial Public Class MVConfig
             Me.txtDataFileName.Text = ""
         End Try
     End Sub
-    Private Sub cboRateDP_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cboRateDP_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboRateDP.SelectedIndexChanged
         ' While NoControlFix is set, control changes are not copied into ActiveData.
         If NoControlFix = True Then Exit Sub
 
@@ -222,7 +222,7 @@ Partial Public Class MVConfig
         LastPV2DP = ActiveData(Index).ByteValue(0)
         fix_DP_changed(10, b)
     End Sub
-    Private Sub cboTotalDP_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cboTotalDP_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboTotalDP.SelectedIndexChanged
         If NoControlFix = True Then Exit Sub
 
         Dim Index As Integer
@@ -258,7 +258,7 @@ Partial Public Class MVConfig
         LastCHBTotalDP = ActiveData(Index).ByteValue(0)
         fix_DP_changed(17, b)
     End Sub
-    Private Sub cboGrandTotalDP_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cboGrandTotalDP_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboGrandTotalDP.SelectedIndexChanged
         If NoControlFix = True Then Exit Sub
         Dim Index As Integer
         Dim b As Byte
@@ -323,7 +323,7 @@ Partial Public Class MVConfig
         fix_DP_changed(6, b)
     End Sub
 
-    Public Sub cboAoutSource_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub cboAoutSource_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboAoutSource.SelectedIndexChanged
         If NoControlFix = True Then Exit Sub
 
         Dim Index As Integer
@@ -377,7 +377,7 @@ Partial Public Class MVConfig
         adjust_DP(txtCH3AoutDisp_2, "CH3 AoutDisplay_2", LastCH3AoutSrc)
         LastCH3AoutSrc = get_AOut_DP(Index)
     End Sub
-    Private Sub chkBreak_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chkBreak_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkBreak.CheckedChanged
         If NoControlFix = True Then Exit Sub
 
         Dim Index As Integer
@@ -433,7 +433,7 @@ Partial Public Class MVConfig
         ActiveData(Index).ByteValue(1) = 0
         ActiveData(Index).StrValue = cboQuadMode.Text
     End Sub
-    Private Sub cboMainDisplay_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cboMainDisplay_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboMainDisplay.SelectedIndexChanged
         Dim Index As Integer
 
         Index = get_dataframe_index("MainDisplay")
@@ -441,7 +441,7 @@ Partial Public Class MVConfig
         ActiveData(Index).ByteValue(1) = 0
         ActiveData(Index).StrValue = cboMainDisplay.Text
     End Sub
-    Private Sub cboSmallDisplay_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cboSmallDisplay_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboSmallDisplay.SelectedIndexChanged
         Dim Index As Integer
 
         Index = get_dataframe_index("SmallDisplay")
@@ -449,7 +449,7 @@ Partial Public Class MVConfig
         ActiveData(Index).ByteValue(1) = 0
         ActiveData(Index).StrValue = cboSmallDisplay.Text
     End Sub
-    Private Sub cboDisplayIntensity_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cboDisplayIntensity_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboDisplayIntensity.SelectedIndexChanged
         Dim Index As Integer
 
         Index = get_dataframe_index("DisplayIntensity")
@@ -460,7 +460,7 @@ Partial Public Class MVConfig
         ActiveData(Index).StrValue = cboDisplayIntensity.Text
     End Sub
 
-    Private Sub txtAoutDisp_1_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs)
+    Private Sub txtAoutDisp_1_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles txtAoutDisp_1.KeyPress
         Dim KeyAscii As Byte = Asc(eventArgs.KeyChar)
         ' proc_txt applies the key itself and returns the new caret position.
         txtAoutDisp_1.SelectionStart = proc_txt(txtAoutDisp_1, "AoutDisplay_1", Asc(eventArgs.KeyChar), txtAoutDisp_1.SelectionStart, txtAoutDisp_1.SelectionLength)
@@ -468,7 +468,7 @@ Partial Public Class MVConfig
         ' goes through proc_txt.
         eventArgs.Handled = True
     End Sub
-    Private Sub txtAoutDisp_1_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtAoutDisp_1_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtAoutDisp_1.Leave
         Dim fm As Integer
         ' fix_DP returns the caret position to restore; the Select call places the caret there
         ' with no selection.
@@ -476,24 +476,24 @@ Partial Public Class MVConfig
         txtAoutDisp_1.Select(fm, 0)
     End Sub
 
-    Private Sub txtAoutDisp_2_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs)
+    Private Sub txtAoutDisp_2_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles txtAoutDisp_2.KeyPress
         Dim KeyAscii As Byte = Asc(eventArgs.KeyChar)
 
         txtAoutDisp_2.SelectionStart = proc_txt(txtAoutDisp_2, "AoutDisplay_2", Asc(eventArgs.KeyChar), txtAoutDisp_2.SelectionStart, txtAoutDisp_2.SelectionLength)
         eventArgs.Handled = True
     End Sub
-    Private Sub txtAoutDisp_2_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtAoutDisp_2_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtAoutDisp_2.Leave
         Dim fm As Integer
         fm = fix_DP(txtAoutDisp_2, "AoutDisplay_2")
         txtAoutDisp_2.Select(fm, 0)
     End Sub
 
-    Private Sub txtAoutOutput_1_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs)
+    Private Sub txtAoutOutput_1_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles txtAoutOutput_1.KeyPress
         Dim KeyAscii As Byte = Asc(eventArgs.KeyChar)
         txtAoutOutput_1.SelectionStart = proc_txt(txtAoutOutput_1, "AoutOutput_1", Asc(eventArgs.KeyChar), txtAoutOutput_1.SelectionStart, txtAoutOutput_1.SelectionLength)
         eventArgs.Handled = True
     End Sub
-    Private Sub txtAoutOutput_1_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtAoutOutput_1_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtAoutOutput_1.Leave
         Dim fm As Integer
         fm = fix_DP(txtAoutOutput_1, "AoutOutput_1")
         txtAoutOutput_1.Select(fm, 0)
@@ -501,12 +501,12 @@ Partial Public Class MVConfig
         LastCH1AoutO1 = txtAoutOutput_1.Text
     End Sub
 
-    Private Sub txtAoutOutput_2_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs)
+    Private Sub txtAoutOutput_2_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles txtAoutOutput_2.KeyPress
         Dim KeyAscii As Byte = Asc(eventArgs.KeyChar)
         txtAoutOutput_2.SelectionStart = proc_txt(txtAoutOutput_2, "AoutOutput_2", Asc(eventArgs.KeyChar), txtAoutOutput_2.SelectionStart, txtAoutOutput_2.SelectionLength)
         eventArgs.Handled = True
     End Sub
-    Private Sub txtAoutOutput_2_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtAoutOutput_2_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtAoutOutput_2.Leave
         Dim fm As Integer
         fm = fix_DP(txtAoutOutput_2, "AoutOutput_2")
         txtAoutOutput_2.Select(fm, 0)

@@ -82,7 +82,7 @@ Partial Public Class MVConfig
         Pos = fix_DP(txtManAout, "AoutManual")
         txtManAout.Select(Pos, 0)
     End Sub
-    Private Sub cboTotalTimeBase_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboTotalTimeBase_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboTotalTimeBase.SelectedIndexChanged
         Dim CB As Integer
         CB = get_dataframe_index("TotalTimeBase")
         ' The selected index is the stored code in byte 0, byte 1 is cleared, and StrValue keeps
@@ -100,14 +100,14 @@ Partial Public Class MVConfig
         ActiveData(CB).ByteValue(1) = 0
         ActiveData(CB).StrValue = cboCHBTotalTimeBase.Text
     End Sub
-    Private Sub cboGTotalTimeBase_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboGTotalTimeBase_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboGTotalTimeBase.SelectedIndexChanged
         Dim CB As Integer
         CB = get_dataframe_index("GTotalTimeBase")
         ActiveData(CB).ByteValue(0) = CByte(cboGTotalTimeBase.SelectedIndex)
         ActiveData(CB).ByteValue(1) = 0
         ActiveData(CB).StrValue = cboGTotalTimeBase.Text
     End Sub
-    Private Sub cboTotalResetMode_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboTotalResetMode_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboTotalResetMode.SelectedIndexChanged
         Dim CB As Integer
         CB = get_dataframe_index("TotalResetMode")
         ActiveData(CB).ByteValue(0) = CByte(cboTotalResetMode.SelectedIndex)
@@ -123,7 +123,7 @@ Partial Public Class MVConfig
         ActiveData(CB).ByteValue(1) = 0
         ActiveData(CB).StrValue = cboCHBTotalResetMode.Text
     End Sub
-    Private Sub cboGTotalResetMode_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboGTotalResetMode_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboGTotalResetMode.SelectedIndexChanged
         Dim CB As Integer
         CB = get_dataframe_index("GTotalResetMode")
         ActiveData(CB).ByteValue(0) = CByte(cboGTotalResetMode.SelectedIndex)
@@ -137,12 +137,12 @@ Partial Public Class MVConfig
         ActiveData(CB).ByteValue(1) = 0
         ActiveData(CB).StrValue = cboCHBGTotalResetMode.Text
     End Sub
-    Private Sub txtTotalConvFact_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtTotalConvFact_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTotalConvFact.KeyPress
         Dim keyAscii As Byte = CByte(Asc(e.KeyChar))
         txtTotalConvFact.SelectionStart = proc_txt(txtTotalConvFact, "TotalConvFactor", CByte(Asc(e.KeyChar)), txtTotalConvFact.SelectionStart, txtTotalConvFact.SelectionLength)
         e.Handled = True
     End Sub
-    Private Sub txtTotalConvFact_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtTotalConvFact_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTotalConvFact.Leave
         Dim Pos As Integer
         Pos = fix_DP(txtTotalConvFact, "TotalConvFactor")
         txtTotalConvFact.Select(Pos, 0)
@@ -271,7 +271,7 @@ Partial Public Class MVConfig
         ' count.
         init_scales()
     End Sub
-    Private Sub cboNumPriPoints_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboNumPriPoints_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboNumPriPoints.SelectedIndexChanged
         Dim CB1 As Integer
         Dim CB2 As Integer
         If NoControlFix Then
@@ -334,7 +334,7 @@ Partial Public Class MVConfig
         End If
         ActiveData(CB2).StrValue = (BitConverter.ToString(ActiveData(CB2).ByteValue, 0))
     End Sub
-    Private Sub txtFilterValue_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtFilterValue_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtFilterValue.KeyPress
         Dim CB As Integer
         Dim Pos As Integer
         Dim keyAscii As Byte = CByte(Asc(e.KeyChar))
@@ -396,7 +396,7 @@ Partial Public Class MVConfig
         ' Every key is marked handled, so the box never inserts a character on its own.
         e.Handled = True
     End Sub
-    Private Sub txtFilterValue_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtFilterValue_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFilterValue.Leave
         Dim CB As Integer
         CB = get_dataframe_index("FilterValue")
         ' Leaving the box applies the same minimums as pressing Enter, so a value typed without

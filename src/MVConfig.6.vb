@@ -128,7 +128,7 @@ Partial Public Class MVConfig
     'Date:  8/19/08
     'Purpose: Set high speed filter if pulse meter, else do nothing at this point
     '-----------------------------------------------------------------------------------
-    Private Sub radHighSpeed_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub radHighSpeed_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles radHighSpeed.Click
 
         Dim i, x As Integer
 
@@ -201,7 +201,7 @@ Partial Public Class MVConfig
     ''' pattern. The caret goes where proc_txt says, and e.Handled stops the text box from also
     ''' inserting the key.
     ''' </summary>
-    Private Sub txtBypass_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtBypass_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBypass.KeyPress
 
         Dim keyascii As Byte = Asc(e.KeyChar)
 
@@ -213,7 +213,7 @@ Partial Public Class MVConfig
     ''' <summary>
     ''' On Leave these boxes pass through fix_DP, and its result becomes the caret position.
     ''' </summary>
-    Private Sub txtBypass_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtBypass_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBypass.Leave
 
         Dim x As Integer
 
@@ -222,7 +222,7 @@ Partial Public Class MVConfig
 
     End Sub
 
-    Private Sub txtCutoff_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtCutoff_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCutoff.KeyPress
 
         Dim keyascii As Byte = Asc(e.KeyChar)
 
@@ -231,7 +231,7 @@ Partial Public Class MVConfig
 
     End Sub
 
-    Private Sub txtCutoff_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtCutoff_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCutoff.Leave
 
         Dim x As Integer
 
@@ -276,7 +276,7 @@ Partial Public Class MVConfig
 
     End Sub
 
-    Private Sub cboFunction_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboFunction_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboFunction.SelectedIndexChanged
 
         Dim i As Integer
 
@@ -309,7 +309,7 @@ Partial Public Class MVConfig
 
     End Sub
 
-    Private Sub txtExponent_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtExponent_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtExponent.KeyPress
 
         Dim keyascii As Byte = Asc(e.KeyChar)
 
@@ -318,7 +318,7 @@ Partial Public Class MVConfig
 
     End Sub
 
-    Private Sub txtExponent_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtExponent_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtExponent.Leave
 
         Dim x As Integer
 
@@ -327,14 +327,14 @@ Partial Public Class MVConfig
 
     End Sub
 
-    Private Sub txtDiameter_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDiameter_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDiameter.Enter
 
         ' LastDiameter is the value restored on Leave if RHT_calc rejects the edited diameter.
         LastDiameter = txtDiameter.Text
 
     End Sub
 
-    Private Sub txtDiameter_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDiameter_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDiameter.KeyPress
 
         Dim keyascii As Byte = Asc(e.KeyChar)
 
@@ -343,7 +343,7 @@ Partial Public Class MVConfig
 
     End Sub
 
-    Private Sub txtDiameter_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDiameter_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDiameter.Leave
 
         Dim x As Integer
 
@@ -369,7 +369,7 @@ Partial Public Class MVConfig
 
     End Sub
 
-    Private Sub chkInchCm_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkInchCm_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkInchCm.Click
 
         Dim i As Integer
         Dim y As Boolean = True
@@ -392,14 +392,14 @@ Partial Public Class MVConfig
 
     End Sub
 
-    Private Sub txtLength_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtLength_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLength.Enter
 
         ' LastLength is the value restored on Leave if RHT_calc rejects the edited length.
         LastLength = txtLength.Text
 
     End Sub
 
-    Private Sub txtLength_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtLength_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtLength.KeyPress
 
         Dim keyascii As Byte = Asc(e.KeyChar)
 
@@ -408,7 +408,7 @@ Partial Public Class MVConfig
 
     End Sub
 
-    Private Sub txtLength_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtLength_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLength.Leave
 
         Dim x As Integer
 
@@ -461,7 +461,7 @@ Partial Public Class MVConfig
     'Purpose: Do edit of analog out URange value
     'Index into Active data array: "AoutURange"
     '-----------------------------------------------------------------------------------
-    Private Sub txtAoutURange_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtAoutURange_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtAoutURange.KeyPress
 
         Dim keyascii As Byte = Asc(e.KeyChar)
 
@@ -470,7 +470,7 @@ Partial Public Class MVConfig
 
     End Sub
 
-    Private Sub txtAoutURange_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtAoutURange_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAoutURange.Leave
 
         Dim x As Integer
 
@@ -485,7 +485,7 @@ Partial Public Class MVConfig
     'Purpose: Do edit of analog out max control
     'Index into Active data array: "AoutMax"
     '-----------------------------------------------------------------------------------
-    Private Sub txtAoutMax_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtAoutMax_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtAoutMax.KeyPress
 
         Dim keyascii As Byte = Asc(e.KeyChar)
 
@@ -494,7 +494,7 @@ Partial Public Class MVConfig
 
     End Sub
 
-    Private Sub txtAoutMax_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtAoutMax_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAoutMax.Leave
 
         Dim x As Integer
 
@@ -509,7 +509,7 @@ Partial Public Class MVConfig
     'Purpose: Do edit of analog out min control
     'Index into Active data array: "AoutMin"
     '-----------------------------------------------------------------------------------
-    Private Sub txtAoutMin_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtAoutMin_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtAoutMin.KeyPress
 
         Dim keyascii As Byte = Asc(e.KeyChar)
 
@@ -518,7 +518,7 @@ Partial Public Class MVConfig
 
     End Sub
 
-    Private Sub txtAoutMin_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtAoutMin_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAoutMin.Leave
 
         Dim x As Integer
 
@@ -533,7 +533,7 @@ Partial Public Class MVConfig
     'Purpose: Do edit of analog out break
     'Index into Active data array: "AoutBreak"
     '-----------------------------------------------------------------------------------
-    Private Sub txtAoutBreak_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtAoutBreak_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtAoutBreak.KeyPress
 
         Dim keyascii As Byte = Asc(e.KeyChar)
 
@@ -542,7 +542,7 @@ Partial Public Class MVConfig
 
     End Sub
 
-    Private Sub txtAoutBreak_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtAoutBreak_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAoutBreak.Leave
 
         Dim x As Integer
 

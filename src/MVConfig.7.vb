@@ -53,10 +53,7 @@ Partial Public Class MVConfig
         txtRTDTotal.Select(pos, 0)
     End Sub
 
-    ''' <summary>
-    ''' These two handlers have no Handles clause, so they run only if attached with AddHandler.
-    ''' </summary>
-    Private Sub txtKFactor_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtKFactor_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtKFactor.KeyPress
         Dim AscNum As Byte
         AscNum = Asc(e.KeyChar)
         Dim pos As Integer
@@ -67,7 +64,7 @@ Partial Public Class MVConfig
         e.Handled = True
     End Sub
 
-    Private Sub txtKFactor_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtKFactor_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtKFactor.Leave
         Dim pos As Integer
         pos = fix_DP(txtKFactor, "KFactor")
         txtKFactor.Select(pos, 0)

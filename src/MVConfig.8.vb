@@ -378,27 +378,27 @@ Partial Public Class MVConfig
     ''' disables it. The GTotal and CHB handlers below follow the same pattern with their own
     ''' entries.
     ''' </summary>
-    Private Sub radTotalCountDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub radTotalCountDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radTotalCountDown.Click
         Dim data_index As Integer
         data_index = get_dataframe_index("TotalUpDown")
         ActiveData(data_index).ByteValue(0) = 1
         txtTCountDownStart.Enabled = True
     End Sub
 
-    Private Sub radTotalCountUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub radTotalCountUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radTotalCountUp.Click
         Dim data_index As Integer
         data_index = get_dataframe_index("TotalUpDown")
         ActiveData(data_index).ByteValue(0) = 0
         txtTCountDownStart.Enabled = False
     End Sub
-    Private Sub radGTotalCountUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub radGTotalCountUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radGTotalCountUp.Click
         Dim data_index As Integer
         data_index = get_dataframe_index("GTotalUpDown")
         ActiveData(data_index).ByteValue(0) = 0
         txtGTCountDownStart.Enabled = False
     End Sub
 
-    Private Sub radGTotalCountDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub radGTotalCountDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radGTotalCountDown.Click
         Dim data_index As Integer
         data_index = get_dataframe_index("GTotalUpDown")
         ActiveData(data_index).ByteValue(0) = 1
@@ -430,7 +430,7 @@ Partial Public Class MVConfig
         txtCHBGTCountDownStart.Enabled = True
     End Sub
 
-    Private Sub txtTCountDownStart_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtTCountDownStart_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtTCountDownStart.KeyPress
         Dim keyval As Byte
         keyval = Asc(e.KeyChar)
         ' proc_txt does the whole edit from the key code and the current selection, and returns
@@ -440,7 +440,7 @@ Partial Public Class MVConfig
         txtTCountDownStart.SelectionStart = val
         e.Handled = True
     End Sub
-    Private Sub txtTCountDownStart_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtTCountDownStart_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTCountDownStart.Leave
         Dim val As Integer
         val = fix_DP(txtTCountDownStart, "TCountDownStart")
         ' fix_DP reformats the decimal point on leaving and returns a caret position. Nothing
@@ -448,7 +448,7 @@ Partial Public Class MVConfig
         txtTCountDownStart.Select(val, Nothing)
     End Sub
 
-    Private Sub txtGTCountDownStart_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtGTCountDownStart_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtGTCountDownStart.KeyPress
         Dim keyval As Byte
         keyval = Asc(e.KeyChar)
         Dim val As Integer = proc_txt(txtGTCountDownStart, "GTCountDownStart", Asc(e.KeyChar), txtGTCountDownStart.SelectionStart, txtGTCountDownStart.SelectionLength)
@@ -456,7 +456,7 @@ Partial Public Class MVConfig
         e.Handled = True
     End Sub
 
-    Private Sub txtGTCountDownStart_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtGTCountDownStart_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtGTCountDownStart.Leave
         Dim val As Integer
         val = fix_DP(txtGTCountDownStart, "GTCountDownStart")
         txtGTCountDownStart.Select(val, Nothing)
@@ -489,7 +489,7 @@ Partial Public Class MVConfig
         txtCHBGTCountDownStart.Select(val, Nothing)
     End Sub
 
-    Private Sub txtEngUnits_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtEngUnits_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtEngUnits.TextChanged
         ' Only the engineering units box skips fix_units_text while NoControlFix is set. The other
         ' units boxes always pass their changes on.
         If Not NoControlFix Then
@@ -497,18 +497,18 @@ Partial Public Class MVConfig
         End If
     End Sub
 
-    Private Sub txtEngUnits_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtEngUnits_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtEngUnits.KeyPress
         fix_units_keypress("EngUnits Disp", txtEngUnits, e)
 
         ' The key is always marked handled, so fix_units_keypress alone decides what reaches the
         ' box.
         e.Handled = True
     End Sub
-    Private Sub txtCHBUnits_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtCHBUnits_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCHBUnits.TextChanged
         fix_units_text("CHB EngUnits Disp", txtCHBUnits)
     End Sub
 
-    Private Sub txtCHBUnits_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtCHBUnits_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCHBUnits.KeyPress
         fix_units_keypress("CHB EngUnits Disp", txtCHBUnits, e)
         e.Handled = True
     End Sub
@@ -520,20 +520,20 @@ Partial Public Class MVConfig
         e.Handled = True
     End Sub
 
-    Private Sub txtCHATotalUnits_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtCHATotalUnits_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCHATotalUnits.TextChanged
         fix_units_text("CHA TotalUnits Disp", txtCHATotalUnits)
     End Sub
 
-    Private Sub txtCHATotalUnits_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtCHATotalUnits_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCHATotalUnits.KeyPress
         fix_units_keypress("CHA TotalUnits Disp", txtCHATotalUnits, e)
         e.Handled = True
     End Sub
 
-    Private Sub txtCHAGTotalUnits_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtCHAGTotalUnits_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCHAGTotalUnits.TextChanged
         fix_units_text("CHA GTotalUnits Disp", txtCHAGTotalUnits)
     End Sub
 
-    Private Sub txtCHAGTotalUnits_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtCHAGTotalUnits_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCHAGTotalUnits.KeyPress
         fix_units_keypress("CHA GTotalUnits Disp", txtCHAGTotalUnits, e)
         e.Handled = True
     End Sub
@@ -556,7 +556,7 @@ Partial Public Class MVConfig
         e.Handled = True
     End Sub
 
-    Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
         About.Visible = True
     End Sub
 

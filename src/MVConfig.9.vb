@@ -75,7 +75,7 @@ Partial Public Class MVConfig
         excel_in()
     End Sub
 
-    Private Sub ChangeMeterTypeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ChangeMeterTypeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangeMeterTypeToolStripMenuItem.Click
         ' The form is hidden and disabled rather than closed, so FormClosing, which ends the
         ' program, does not run.
         MVStartup.txtStatus.Text = ""
@@ -85,7 +85,7 @@ Partial Public Class MVConfig
         Me.Enabled = False
     End Sub
 
-    Private Sub PrintConfigurationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PrintConfigurationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintConfigurationToolStripMenuItem.Click
         PrintConfig()
     End Sub
 
@@ -163,15 +163,15 @@ Partial Public Class MVConfig
         e.Handled = True
     End Sub
 
-    Private Sub cboMainDisplay_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboMainDisplay_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboMainDisplay.KeyPress
         e.Handled = True
     End Sub
 
-    Private Sub cboSmallDisplay_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboSmallDisplay_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboSmallDisplay.KeyPress
         e.Handled = True
     End Sub
 
-    Private Sub cboRateDP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboRateDP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboRateDP.KeyPress
         e.Handled = True
     End Sub
 
@@ -187,7 +187,7 @@ Partial Public Class MVConfig
         e.Handled = True
     End Sub
 
-    Private Sub cboTotalDP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboTotalDP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboTotalDP.KeyPress
         e.Handled = True
     End Sub
 
@@ -195,7 +195,7 @@ Partial Public Class MVConfig
         e.Handled = True
     End Sub
 
-    Private Sub cboGrandTotalDP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboGrandTotalDP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboGrandTotalDP.KeyPress
         e.Handled = True
     End Sub
 
@@ -203,7 +203,7 @@ Partial Public Class MVConfig
         e.Handled = True
     End Sub
 
-    Private Sub cboNumPriPoints_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboNumPriPoints_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboNumPriPoints.KeyPress
         e.Handled = True
     End Sub
 
@@ -215,11 +215,11 @@ Partial Public Class MVConfig
         e.Handled = True
     End Sub
 
-    Private Sub cboTotalTimeBase_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboTotalTimeBase_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboTotalTimeBase.KeyPress
         e.Handled = True
     End Sub
 
-    Private Sub cboTotalResetMode_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboTotalResetMode_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboTotalResetMode.KeyPress
         e.Handled = True
     End Sub
 
@@ -227,11 +227,11 @@ Partial Public Class MVConfig
         e.Handled = True
     End Sub
 
-    Private Sub cboGTotalTimeBase_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboGTotalTimeBase_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboGTotalTimeBase.KeyPress
         e.Handled = True
     End Sub
 
-    Private Sub cboGTotalResetMode_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboGTotalResetMode_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboGTotalResetMode.KeyPress
         e.Handled = True
     End Sub
 
@@ -239,11 +239,11 @@ Partial Public Class MVConfig
         e.Handled = True
     End Sub
 
-    Private Sub cboFunction_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboFunction_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboFunction.KeyPress
         e.Handled = True
     End Sub
 
-    Sub cboAoutSource_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Sub cboAoutSource_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboAoutSource.KeyPress
         e.Handled = True
     End Sub
     Sub cboCH2AoutSource_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboCH2AoutSource.KeyPress
@@ -253,7 +253,7 @@ Partial Public Class MVConfig
         e.Handled = True
     End Sub
 
-    Private Sub dgvPrimaryScale_CellLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgvPrimaryScale_CellLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvPrimaryScale.CellLeave
         Dim locIndex1 As Integer
         locIndex1 = find_cell_index(False, dgvPrimaryScale.CurrentCell.RowIndex, dgvPrimaryScale.CurrentCell.ColumnIndex)
         ' An empty or Nothing value, for example after Delete, compares equal to "" and restores
@@ -266,7 +266,7 @@ Partial Public Class MVConfig
         dgvPrimaryScale.CurrentCell.Value = txtGridDummy.Text
     End Sub
 
-    Private Sub dgvPrimaryScale_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub dgvPrimaryScale_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dgvPrimaryScale.KeyPress
         Dim locChar As Byte
         Dim locIndex1 As Integer
         locChar = Asc(e.KeyChar)
@@ -296,11 +296,11 @@ Partial Public Class MVConfig
         e.Handled = True
     End Sub
 
-    Private Sub dgvPrimaryScale_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgvPrimaryScale_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvPrimaryScale.CellEnter
         PriFisrtKey = True
     End Sub
 
-    Private Sub dgvPrimaryScale_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs)
+    Private Sub dgvPrimaryScale_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles dgvPrimaryScale.PreviewKeyDown
         If e.KeyCode = Keys.Delete Then
             ' The emptied cell is restored from GridCellBackup when the cell is left.
             dgvPrimaryScale.CurrentCell.Value = ""
