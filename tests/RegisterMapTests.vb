@@ -1,0 +1,120 @@
+Public Class RegisterMapTests
+
+    ''' <summary>
+    ''' From the program's start, with no port and so no meter, Configure for PD6000 takes the
+    ''' default-file path; with no default file the Configure screen opens on the template's
+    ''' default values.
+    ''' </summary>
+    <Fact>
+    Public Sub Configure_without_a_meter_opens_the_screen_on_the_template_defaults()
+        UiThread.Run(Sub()
+                         Try
+                             Dim f As MVConfig = configure_offline("PD6000", Nothing)
+                             Assert.True(f.Visible)
+                             Assert.Equal("Meter data loaded from Default file", f.txtConfigStatus.Text)
+                             Assert.Equal("2", f.cboNumPriPoints.Text)
+                             Assert.Equal("8", f.cboDisplayIntensity.Text)
+                             Assert.Equal("0", f.txtFilterValue.Text)
+                             Assert.Equal("100", f.txtAoutDisp_2.Text)
+                             Assert.Equal("SFT000", f.txtSfwrID.Text)
+                             Assert.Equal("Rate", MVUtilities.cboRelAssign(7).Text)
+                         Finally
+                             close_configure()
+                         End Try
+                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A dual model opens from the default file that Save Defaults wrote for it, with the Ch B
+    ''' controls placed and the model's totalizer lists in the relays.
+    ''' </summary>
+    <Fact>
+    Public Sub Configure_without_a_meter_opens_a_dual_model_from_its_default_file()
+        UiThread.Run(Sub()
+                         Try
+                             Dim f As MVConfig = configure_offline("PD6262", 6262)
+                             Assert.True(f.Visible)
+                             Assert.Equal("Default data", f.txtDataFileName.Text)
+                             Assert.Equal("2", f.cboNumCHBPoints.Text)
+                             Assert.Equal("1.0", f.txtCHBTotalConvFact.Text)
+                             Assert.Equal("Ch A Rate", MVUtilities.cboRelAssign(0).Text)
+                         Finally
+                             close_configure()
+                         End Try
+                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Every block the code moves in one request starts at a name and covers the frames after it,
+    ''' so their registers must follow each other by width (2 for DT_FLOAT and DT_LONG).
+    ''' </summary>
+    <Fact>
+    Public Sub Every_block_transfer_covers_contiguous_registers()
+        UiThread.Run(Sub()
+                         MVUtilities.AppInit()
+                         Dim blocks() As String = {"MeterModelRes|" & MVUtilities.MaxRegisters, "Sfwr ID|" & MVUtilities.ROnlyRegisters, _
+                                                   "Rate|" & MVUtilities.MonRegisters, "PassWord1|5", "Array M1|17", "Pri MA Disp1|130", _
+                                                   "Pri V Disp1|65", "Pri P Disp1|65", "PV2 MA Disp1|34", "PV2 V Disp1|17", "CHB MA Disp1|130", "CHB P Disp1|65"}
+                         For Each b As String In blocks
+                             Dim first As Integer = MVUtilities.get_dataframe_index(b.Split("|"c)(0))
+                             For i As Integer = first + 1 To first + CInt(b.Split("|"c)(1)) - 1
+                                 Dim prev = MVUtilities.ActiveTemplate(i - 1)
+                                 Dim width As Integer = IIf(prev.DataFormat = MVUtilities.DATA_TYPES.DT_FLOAT Or prev.DataFormat = MVUtilities.DATA_TYPES.DT_LONG, 2, 1)
+                                 Assert.True(MVUtilities.ActiveTemplate(i).Register = prev.Register + width, b & " block breaks at " & MVUtilities.ActiveTemplate(i).Name)
+                             Next
+                         Next
+                         ' the scale transfers end on their tables' USE frames
+                         Assert.Equal("USE PRI V", MVUtilities.ActiveTemplate(MVUtilities.get_dataframe_index("Pri MA Disp1") + 129).Name)
+                         Assert.Equal("USE CHB P", MVUtilities.ActiveTemplate(MVUtilities.get_dataframe_index("CHB P Disp1") + 64).Name)
+                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Starts the program's state (AppInit), selects the model in the start screen and clicks
+    ''' Configure with the port closed. For a model other than PD6000 the default file that holds
+    ''' its model number is first written by the Save Defaults menu, as after a session with the
+    ''' meter, and removed again at the end.
+    ''' </summary>
+    Private Shared Function configure_offline(ByVal model As String, ByVal meterType As Object) As MVConfig
+        Dim s As MVStartup = My.MyProject.Forms.MVStartup
+        Dim f As MVConfig = My.MyProject.Forms.MVConfig
+        Dim dft As String = Nothing
+        MVUtilities.AppInit()
+        MVUtilities.ComPortReady = False
+        s.cboMeterType.SelectedIndex = s.cboMeterType.Items.IndexOf(model)
+        dft = Path.Combine(Application.StartupPath, "Meter Data", "Meter" & MVUtilities.MeterTypeArray(s.cboMeterType.SelectedIndex).MeterSelIndex & "__Default_file__.dft")
+        Try
+            If meterType IsNot Nothing Then
+                MVUtilities.ActiveData(MVUtilities.get_dataframe_index("IntMeterType")).ByteValue = BitConverter.GetBytes(CUShort(meterType))
+                click(f, "SaveDefaultsToolStripMenuItem_Click")
+            End If
+            click(s, "cmdConfig_Click")
+        Finally
+            File.Delete(dft)
+        End Try
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' Hides the Configure screen and drops it, with the relay arrays built on it, so that later
+    ''' tests start the program on a fresh one: Configure removes tab pages AppInit takes by position.
+    ''' </summary>
+    Private Shared Sub close_configure()
+        My.MyProject.Forms.MVConfig.Visible = False
+        My.MyProject.Forms.MVConfig = Nothing
+        MVUtilities.PanelExists = False
+    End Sub
+
+    ''' <summary>
+    ''' Runs a form's click handler as its control would; the forms are not shown here, so
+    ''' PerformClick would not raise the event.
+    ''' </summary>
+    Private Shared Sub click(ByVal form As Form, ByVal handler As String)
+        Try
+            form.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form, New Object() {form, EventArgs.Empty})
+        Catch ex As Reflection.TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Sub
+
+End Class
