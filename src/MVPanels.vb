@@ -99,14 +99,14 @@ Partial Module MVUtilities
                 AddHandler radDOOnOff(r).Click, AddressOf MVConfig.srv_man_DigOut_event
 
                 ' Digital inputs and outputs, a caption over each combo, 40 pixels a row.
-                lblDigIn(r) = new_panel_control(New Label, "lblDigIn", r, MVConfig.panDigIn, 10, 30 + r * 40, 100, 15)
+                lblDigIn(r) = new_panel_control(New Label, "lblDigIn", r, MVConfig.panDigIn, 10, 10 + r * 40, 100, 15)
                 lblDigIn(r).Text = "Digital Input " & CStr(r + 1)
-                cboDigIn(r) = new_panel_control(New ComboBox, "cboDigIn", r, MVConfig.panDigIn, 10, 45 + r * 40, 103, 21)
+                cboDigIn(r) = new_panel_control(New ComboBox, "cboDigIn", r, MVConfig.panDigIn, 10, 25 + r * 40, 103, 21)
                 AddHandler cboDigIn(r).SelectedIndexChanged, AddressOf MVConfig.srv_user_DigIn
                 AddHandler cboDigIn(r).KeyPress, AddressOf MVConfig.srv_user_DigIn_kp
-                lblDigOut(r) = new_panel_control(New Label, "lblDigOut", r, MVConfig.panDigOut, 10, 30 + r * 40, 100, 15)
+                lblDigOut(r) = new_panel_control(New Label, "lblDigOut", r, MVConfig.panDigOut, 10, 10 + r * 40, 100, 15)
                 lblDigOut(r).Text = "Digital Output " & CStr(r + 1)
-                cboDigOut(r) = new_panel_control(New ComboBox, "cboDigOut", r, MVConfig.panDigOut, 10, 45 + r * 40, 103, 21)
+                cboDigOut(r) = new_panel_control(New ComboBox, "cboDigOut", r, MVConfig.panDigOut, 10, 25 + r * 40, 103, 21)
                 AddHandler cboDigOut(r).SelectedIndexChanged, AddressOf MVConfig.srv_user_DigOut
                 AddHandler cboDigOut(r).KeyPress, AddressOf MVConfig.srv_user_DigOut_kp
             Next
@@ -114,12 +114,11 @@ Partial Module MVUtilities
             panPreclose(0).Visible = False
             lblRelays(12).Visible = False
 
-            ' Function keys in the same rows. F4 lies below the 150 pixels fix_dependencies gives
-            ' panFuncKey without the F4 option, so it shows only when the panel grows to 191.
+            ' Function keys in the same rows.
             For k = 0 To 3
-                lblFKey(k) = new_panel_control(New Label, "lblFKey", k, MVConfig.panFuncKey, 10, 30 + k * 40, 100, 15)
+                lblFKey(k) = new_panel_control(New Label, "lblFKey", k, MVConfig.panFuncKey, 10, 10 + k * 40, 100, 15)
                 lblFKey(k).Text = "Function Key " & CStr(k + 1)
-                cboFKey(k) = new_panel_control(New ComboBox, "cboFKey", k, MVConfig.panFuncKey, 10, 45 + k * 40, 103, 21)
+                cboFKey(k) = new_panel_control(New ComboBox, "cboFKey", k, MVConfig.panFuncKey, 10, 25 + k * 40, 103, 21)
                 AddHandler cboFKey(k).SelectedIndexChanged, AddressOf MVConfig.srv_user_FKey
                 AddHandler cboFKey(k).KeyPress, AddressOf MVConfig.srv_user_FKey_kp
             Next
@@ -142,6 +141,9 @@ Partial Module MVUtilities
             lblDOCntrl(r).Visible = r < DigIOCount
             panDOCntrl(r).Visible = r < DigIOCount
         Next
+        ' F4 exists only with the F4 option, for which fix_dependencies makes panFuncKey taller.
+        lblFKey(3).Visible = Meter_Options(METER_OP_F4)
+        cboFKey(3).Visible = Meter_Options(METER_OP_F4)
     End Sub
 
     ''' <summary>
