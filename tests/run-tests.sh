@@ -4,6 +4,8 @@ set -uo pipefail
 config="${1:-Debug}"
 cd "$(dirname "$0")/bin/$config/net48"
 export MONO_IOMAP=all
+# Mono opens the tests' pty pair (tests/SerialTests.vb) only with this ioctl shim.
+export LD_PRELOAD="$PWD/libptyshim.so"
 xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe Tests.dll -parallel none -xml results.xml | tee output.txt
 rc=${PIPESTATUS[0]}
 total=$(grep -o 'total="[0-9]*"' results.xml | head -1 | grep -o '[0-9]*')

@@ -1,0 +1,253 @@
+Imports System.Diagnostics
+Imports System.IO.Ports
+Imports System.Threading
+
+''' <summary>
+''' A socat pty pair of this test run's own, on whose meter end the meter stand-in
+''' (stubs/MeterStandIn) is started by the tests that need a meter. Mono opens a pty only with the
+''' ioctl shim in LD_PRELOAD (see tests/run-tests.sh).
+''' </summary>
+Public Class StandInPair
+    Implements IDisposable
+    Public ReadOnly ProgramEnd As String = "/dev/ttyMVT" & Process.GetCurrentProcess().Id & "a"
+    Public ReadOnly MeterEnd As String = "/dev/ttyMVT" & Process.GetCurrentProcess().Id & "b"
+    Private ReadOnly Socat As Process
+
+    Public Sub New()
+        Socat = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & ProgramEnd & " pty,raw,echo=0,link=" & MeterEnd) With {.UseShellExecute = False})
+        For i As Integer = 1 To 50
+            If File.Exists(ProgramEnd) And File.Exists(MeterEnd) Then Exit For
+            Thread.Sleep(100)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Starts the stand-in with the single-channel seed at address 247; disposing stops it.
+    ''' </summary>
+    Public Function StartMeter() As IDisposable
+        Dim info As New ProcessStartInfo("mono", "MeterStandIn.exe " & MeterEnd & " 247 single.seed") With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
+        info.EnvironmentVariables("LD_PRELOAD") = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libptyshim.so")
+        Dim meter As Process = Process.Start(info)
+        Thread.Sleep(1500)
+        Return New Stopper(meter)
+    End Function
+
+    Private Class Stopper
+        Implements IDisposable
+        Private ReadOnly Meter As Process
+        Public Sub New(ByVal p As Process)
+            Meter = p
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Meter.Kill()
+            Meter.WaitForExit()
+        End Sub
+    End Class
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ' TERM, so socat removes its links.
+        Process.Start("kill", CStr(Socat.Id)).WaitForExit()
+        Socat.WaitForExit()
+    End Sub
+End Class
+
+Public Class SerialTests
+    Implements IClassFixture(Of StandInPair)
+    Private ReadOnly Pair As StandInPair
+
+    Public Sub New(ByVal p As StandInPair)
+        Pair = p
+    End Sub
+
+    ' The program's default form instances (per thread, so read inside UiThread.Run).
+    Private Shared ReadOnly Property Serial As SerialSupport
+        Get
+            Return My.MyProject.Forms.SerialSupport
+        End Get
+    End Property
+    Private Shared ReadOnly Property Startup As MVStartup
+        Get
+            Return My.MyProject.Forms.MVStartup
+        End Get
+    End Property
+    Private Shared ReadOnly Property Config As MVConfig
+        Get
+            Return My.MyProject.Forms.MVConfig
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' A small register map with the identity frames, as init_constants lays them out, and 70 floats.
+    ''' </summary>
+    Private Sub small_map()
+        Dim i As Integer = 0
+        add_frame(i, "MeterModelRes", 1, DATA_TYPES.DT_BYTE)
+        add_frame(i, "RelayCount", 2, DATA_TYPES.DT_BYTE)
+        add_frame(i, "MeterOption", 3, DATA_TYPES.DT_BYTE)
+        add_frame(i, "IntMeterType", 4, DATA_TYPES.DT_UINT)
+        add_frame(i, "Xmit Delay", 5, DATA_TYPES.DT_BYTE)
+        add_frame(i, "Char TO", 6, DATA_TYPES.DT_BYTE)
+        add_frame(i, "Sfwr ID", 1001, DATA_TYPES.DT_STRING)
+        add_frame(i, "Sfwr ID2", 1002, DATA_TYPES.DT_STRING)
+        add_frame(i, "Meter Defaults", 7, DATA_TYPES.DT_UINT, READ_WRITE.RW_WRITEONLY)
+        For n As Integer = 0 To 69
+            add_frame(i, "F" & n, 2000 + 2 * n, DATA_TYPES.DT_FLOAT)
+        Next
+        TotalRegisters = i
+    End Sub
+
+    Private Sub add_frame(ByRef i As Integer, ByVal name As String, ByVal reg As Integer, ByVal format As DATA_TYPES, Optional ByVal rw As READ_WRITE = READ_WRITE.RW_READWRITE)
+        fill_record(i, name, reg, False, format, PROC_TYPE.PT_NONE, rw, "", "", Nothing, "", 0, 0, 0, 0, "", "", "", 0, PRT_SRC.ACT_DATA, False)
+    End Sub
+
+    ''' <summary>
+    ''' Sets the engine up as the program's start does, with the port set to the pair's program end.
+    ''' </summary>
+    Private Sub open_engine(ByVal address As Byte)
+        MVUtilities.AppInit()
+        small_map()
+        MVStartupState.SerPort = Pair.ProgramEnd
+        MVStartupState.MeterAddr = address
+        Serial.init_serial()
+        Serial.open_port()
+        Assert.True(ComPortReady, "the port did not open (is the pty shim in LD_PRELOAD?)")
+        Startup.tmrCommService.Enabled = True
+    End Sub
+
+    <Fact>
+    Public Sub Read_fills_the_frames_from_the_meter()
+        Using meter = Pair.StartMeter()
+            UiThread.Run(Sub()
+                             open_engine(247)
+                             Assert.Equal("Ok", Startup.get_block_data(9, "MeterModelRes"))
+                             Assert.Equal(1, ActiveData(0).ByteValue(0))
+                             Assert.Equal(&H44, ActiveData(1).ByteValue(0))
+                             Assert.Equal(6200, BitConverter.ToUInt16(ActiveData(3).ByteValue, 0))
+                             Assert.Equal("6200", ActiveData(3).StrValue)
+                             Assert.Equal("62", ActiveData(6).StrValue)
+                             Assert.Equal("01", ActiveData(7).StrValue)
+                             Serial.MeterPort.Close()
+                         End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A_write_is_read_back_in_transactions_of_at_most_123_and_125_registers()
+        Using meter = Pair.StartMeter()
+            UiThread.Run(Sub()
+                             open_engine(247)
+                             For n As Integer = 0 To 69
+                                 ActiveData(9 + n).ByteValue = BitConverter.GetBytes(CSng(n * 1.5 - 7))
+                             Next
+                             dngNumRequests = 0
+                             Assert.Equal("Ok", Startup.send_block_data(70, "F0"))
+                             Assert.Equal(2, dngNumRequests)
+                             For n As Integer = 0 To 69
+                                 ActiveData(9 + n).ByteValue = New Byte(20) {}
+                             Next
+                             dngNumRequests = 0
+                             Assert.Equal("Ok", Startup.get_block_data(70, "F0"))
+                             Assert.Equal(2, dngNumRequests)
+                             For n As Integer = 0 To 69
+                                 Assert.Equal(CSng(n * 1.5 - 7), BitConverter.ToSingle(ActiveData(9 + n).ByteValue, 0))
+                             Next
+                             Assert.Equal(CStr(CSng(69 * 1.5 - 7)), ActiveData(78).StrValue)
+                             Serial.MeterPort.Close()
+                         End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Connection_menu_shows_Connected_and_OK_stores_the_choices()
+        Using meter = Pair.StartMeter()
+            UiThread.Run(Sub()
+                             open_engine(247)
+                             Startup.ToolStripMenuItem1.PerformClick()
+                             Assert.Equal("Connected", Serial.lblConnectStatus.Text)
+                             Assert.Equal(Color.Green, Serial.panConnectDot.BackColor)
+                             Assert.True(Serial.butOK.Enabled)
+                             Serial.cboBaudRate.SelectedIndex = 6
+                             Serial.butOK.PerformClick()
+                             Assert.Equal(6, MVStartupState.BaudRate)
+                             Assert.Equal(Pair.ProgramEnd, MVStartupState.SerPort)
+                             Assert.False(Serial.Visible)
+                             Assert.False(CommCheckisOpen)
+                             Assert.True(Serial.check_meter_connection())
+                             Serial.MeterPort.Close()
+                         End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub No_answer_shows_No_Connection_with_CommError_8()
+        Using meter = Pair.StartMeter()
+            UiThread.Run(Sub()
+                             open_engine(246)
+                             Startup.ToolStripMenuItem1.PerformClick()
+                             Assert.Equal("No Connection", Serial.lblConnectStatus.Text)
+                             Assert.False(Serial.butOK.Enabled)
+                             Assert.Equal(8, Serial.CommError)
+                             Assert.Equal(SerialSupport.SEND_STATUS.SS_IDLE, Serial.SendStatus)
+                             ' Closing only hides the form, so the menu can open it again.
+                             Serial.Close()
+                             Assert.False(Serial.IsDisposed Or Serial.Visible Or CommCheckisOpen)
+                             Serial.MeterPort.Close()
+                         End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Bad_CRC_and_exception_replies_end_in_a_comm_error()
+        UiThread.Run(Sub()
+                         open_engine(247)
+                         Startup.tmrCommService.Enabled = False
+                         Using fakeMeter As New SerialPort(Pair.MeterEnd)
+                             fakeMeter.ReadTimeout = 2000
+                             fakeMeter.Open()
+                             ' A whole reply whose CRC's high byte is off by one (&H91 is right), then an exception reply.
+                             For Each reply In {New Byte() {247, 3, 2, 0, 1, &HB1, &H92}, New Byte() {247, &H83, 2, &H20, &HC3}}
+                                 Dim request(7) As Byte
+                                 Serial.start_req(1, "MeterModelRes")
+                                 Serial.comm_service()
+                                 For n As Integer = 0 To 7
+                                     request(n) = fakeMeter.ReadByte()
+                                 Next
+                                 Assert.Equal(New Byte() {247, 3, 0, 1, 0, 1}, request.Take(6).ToArray())
+                                 fakeMeter.Write(reply, 0, reply.Length)
+                                 Do While Serial.SendStatus = SerialSupport.SEND_STATUS.SS_WAIT_REPLY
+                                     Serial.comm_service()
+                                     Thread.Sleep(10)
+                                 Loop
+                                 Assert.Equal(SerialSupport.SEND_STATUS.SS_COMM_ERROR, Serial.SendStatus)
+                                 Assert.Equal(If(reply(1) = 3, SerialSupport.CE_CRC, SerialSupport.CE_EXCEPTION), CInt(Serial.CommError))
+                                 Serial.SendStatus = SerialSupport.SEND_STATUS.SS_IDLE
+                             Next
+                         End Using
+                         Serial.MeterPort.Close()
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub A_received_input_mode_places_the_input_type()
+        UiThread.Run(Sub()
+                         MVUtilities.AppInit()
+                         Dim i As Integer = 0
+                         add_frame(i, "InputMode", 10, DATA_TYPES.DT_UINT)
+                         add_frame(i, "CHB InputMode", 11, DATA_TYPES.DT_UINT)
+                         NoControlFix = True
+                         ActiveData(0).ByteValue(1) = &H23 : ActiveData(0).ByteValue(0) = &H80
+                         Serial.second_process(SerialSupport.XR_FLAG.REC_FLAG, 0)
+                         Assert.True(Config.radTCType.Checked)
+                         Assert.Equal(1, Config.cboDegC_F.SelectedIndex)
+                         Assert.Equal("TC Type", Config.lblSensorType.Text)
+                         ActiveData(0).ByteValue(1) = &H45
+                         Serial.second_process(SerialSupport.XR_FLAG.REC_FLAG, 0)
+                         Assert.Equal(2, Config.cboStarinRange.SelectedIndex)
+                         Assert.True(Config.radRatioOff.Checked)
+                         ActiveData(1).ByteValue(1) = &H11
+                         Serial.second_process(SerialSupport.XR_FLAG.REC_FLAG, 1)
+                         Assert.True(Config.radCHBCurrentInput.Checked)
+                         NoControlFix = False
+                     End Sub)
+    End Sub
+End Class
