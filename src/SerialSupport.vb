@@ -228,7 +228,8 @@ Public Class SerialSupport
         dngNumRequests = dngNumRequests + 1
         dbgBytesSent = dbgBytesSent + request.Count
         RxFrame.Clear()
-        SentTime = Clock.ElapsedMilliseconds
+        ' The wait for the answer starts once the request is out (11 bits a byte).
+        SentTime = Clock.ElapsedMilliseconds + request.Count * 11000 \ MeterPort.BaudRate
         SendStatus = SEND_STATUS.SS_WAIT_REPLY
     End Sub
 
@@ -268,8 +269,9 @@ Public Class SerialSupport
         expected = IIf(ReqFunction = 3, 5 + 2 * TxnRegCount, 8)
         If RxFrame.Count >= 2 AndAlso (RxFrame(1) And &H80) <> 0 Then expected = 5
         If RxFrame.Count < expected Then
-            ' The timer's 10 ms step is added so a gap is never judged shorter than a tick.
-            If Clock.ElapsedMilliseconds - LastRxTime <= MVStartupState.CharTO + 10 Then Exit Sub
+            ' A gap is measured from one arrival to the next, so a byte's time and the timer's
+            ' 10 ms step are added to the byte time out.
+            If Clock.ElapsedMilliseconds - LastRxTime <= MVStartupState.CharTO + 10 + 11000 \ MeterPort.BaudRate Then Exit Sub
             expected = RxFrame.Count
         End If
         reply = RxFrame.GetRange(0, expected).ToArray()
