@@ -25,10 +25,11 @@ Public Class StandInPair
     ''' Starts the stand-in with the single-channel seed at address 247; disposing stops it.
     ''' </summary>
     Public Function StartMeter() As IDisposable
-        Dim info As New ProcessStartInfo("mono", "MeterStandIn.exe " & MeterEnd & " 247 single.seed") With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
+        Dim info As New ProcessStartInfo("mono", "MeterStandIn.exe " & MeterEnd & " 247 single.seed") With {.UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
         info.EnvironmentVariables("LD_PRELOAD") = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libptyshim.so")
         Dim meter As Process = Process.Start(info)
-        Thread.Sleep(1500)
+        ' It tells once its port is open.
+        meter.StandardOutput.ReadLine()
         Return New Stopper(meter)
     End Function
 
@@ -119,7 +120,10 @@ Public Class SerialTests
         Using meter = Pair.StartMeter()
             UiThread.Run(Sub()
                              open_engine(247)
+                             dngNumRequests = 0
                              Assert.Equal("Ok", Startup.get_block_data(9, "MeterModelRes"))
+                             ' Registers 1-6 and 1001-1002; the write-only frame is passed over.
+                             Assert.Equal(2, dngNumRequests)
                              Assert.Equal(1, ActiveData(0).ByteValue(0))
                              Assert.Equal(&H44, ActiveData(1).ByteValue(0))
                              Assert.Equal(6200, BitConverter.ToUInt16(ActiveData(3).ByteValue, 0))
