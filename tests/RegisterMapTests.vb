@@ -98,8 +98,10 @@ Public Class RegisterMapTests
     ''' <summary>
     ''' Hides the Configure screen and drops it, with the relay arrays built on it, so that later
     ''' tests start the program on a fresh one: Configure removes tab pages AppInit takes by position.
+    ''' The start screen, which Configure disabled, is enabled again.
     ''' </summary>
     Private Shared Sub close_configure()
+        My.MyProject.Forms.MVStartup.Enabled = True
         My.MyProject.Forms.MVConfig.Visible = False
         My.MyProject.Forms.MVConfig = Nothing
         MVUtilities.PanelExists = False
