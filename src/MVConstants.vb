@@ -299,15 +299,17 @@ Partial Module MVUtilities
         Next
         PWRegiters = 5
 
-        '*** COMMANDS: written 1 (tare, resets) or &HFF00 (Meter Defaults); Tare Set is also read
-        mapRW = READ_WRITE.RW_WRITEONLY
+        '*** COMMANDS: written 1 (tare, resets) or &HFF00 (Meter Defaults); the tare frames are
+        ' also read, byte 0 <> 0 meaning tared (place_all)
         For Each field In New String() {"Tare Set", "CHB Tare Set", "Tare Reset", "Reset Total", "Reset GTotal", _
                                         "CHB Reset Total", "CHB Reset GTotal", "Meter Defaults"}
+            mapRW = IIf(InStr(field, "Tare Set") <> 0, READ_WRITE.RW_READWRITE, READ_WRITE.RW_WRITEONLY)
             add_frame(field, UINT, Nothing, 0, PG.AllModels)
         Next
 
         ' scratch record for reading data files; never transferred
         mapReg = 0
+        mapRW = READ_WRITE.RW_READWRITE
         add_frame("END_ARRAY", DATA_TYPES.DT_NONE, Nothing, 0, PG.PD_NONE)
         TotalRegisters = mapIndex - 1
 
