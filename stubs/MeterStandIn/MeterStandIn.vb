@@ -5,13 +5,17 @@ Imports System.IO.Ports
 ''' port pair and answers Modbus RTU requests for its slave address: read holding registers (03)
 ''' and write multiple registers (16), from a memory of 65536 registers that starts at 0 and is
 ''' seeded from a file of "register=value" lines (a value is a number, &amp;H hex, or two
-''' characters in quotes for one DT_STRING register). What is written is read back later. A request
-''' with a bad CRC or for another address gets no answer, as on a real bus.
+''' characters in quotes for one DT_STRING register). What is written is read back later, except that
+''' &amp;HFF00 written to the Meter Defaults command register puts every register back to the seed, as a
+''' factory reset. A request with a bad CRC or for another address gets no answer, as on a real bus.
 ''' Start: mono MeterStandIn.exe PORT ADDRESS [SEEDFILE]
 ''' </summary>
 Module MeterStandIn
     Private Registers(65535) As UShort
     Private Address As Byte
+    Private SeedFile As String = ""
+    ' The "Meter Defaults" command frame of the program's register map (init_constants).
+    Private Const METER_DEFAULTS_REG As Integer = 1064
 
     Sub Main(ByVal args() As String)
         Dim port As New SerialPort(args(0), 9600, Parity.None, 8, StopBits.One)
@@ -20,7 +24,8 @@ Module MeterStandIn
         Dim n As Integer
 
         Address = CByte(args(1))
-        If args.Length > 2 Then load_seed(args(2))
+        If args.Length > 2 Then SeedFile = args(2)
+        load_seed()
         port.ReadTimeout = 50
         port.Open()
         Console.WriteLine("Meter stand-in: address " & Address & " on " & args(0))
@@ -43,8 +48,10 @@ Module MeterStandIn
         Loop
     End Sub
 
-    Private Sub load_seed(ByVal fileName As String)
-        For Each line As String In File.ReadAllLines(fileName)
+    Private Sub load_seed()
+        Array.Clear(Registers, 0, Registers.Length)
+        If SeedFile = "" Then Return
+        For Each line As String In File.ReadAllLines(SeedFile)
             Dim eqPos As Integer = line.IndexOf("="c)
             If line.Trim().StartsWith("#") Or eqPos < 1 Then Continue For
             Dim reg As Integer = CInt(line.Substring(0, eqPos).Trim())
@@ -91,6 +98,7 @@ Module MeterStandIn
                     Registers(start + i) = CUShort(request(7 + 2 * i) * 256 + request(8 + 2 * i))
                 Next
                 reply.AddRange(New Byte() {16, request(2), request(3), request(4), request(5)})
+                If start = METER_DEFAULTS_REG And Registers(start) = &HFF00 Then load_seed()
             End If
         Else
             reply.AddRange(New Byte() {CByte(request(1) Or &H80), 1})

@@ -1,0 +1,161 @@
+''' <summary>
+''' A pty pair with the meter stand-in (single-channel seed, address 247) on its meter end, for the
+''' whole of ConfigureTests.
+''' </summary>
+Public Class ConfigureMeter
+    Implements IDisposable
+    Public ReadOnly Pair As New StandInPair()
+    Private ReadOnly Meter As IDisposable
+
+    Public Sub New()
+        Meter = Pair.StartMeter()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        UiThread.Run(Sub() My.MyProject.Forms.SerialSupport.MeterPort.Close())
+        Meter.Dispose()
+        Pair.Dispose()
+    End Sub
+End Class
+
+Public Class ConfigureTests
+    Implements IClassFixture(Of ConfigureMeter)
+    Private ReadOnly Pair As StandInPair
+
+    Public Sub New(ByVal m As ConfigureMeter)
+        Pair = m.Pair
+    End Sub
+
+    Private Shared ReadOnly Property Startup As MVStartup
+        Get
+            Return My.MyProject.Forms.MVStartup
+        End Get
+    End Property
+    Private Shared ReadOnly Property Config As MVConfig
+        Get
+            Return My.MyProject.Forms.MVConfig
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The program's start as MVStartup_Load does it (AppInit, the serial engine on the saved port,
+    ''' the comm timer), with the port set to the pair's program end; then the model is picked and
+    ''' Configure clicked. The Configure screen is a fresh one each time.
+    ''' </summary>
+    Private Sub configure(ByVal model As String, Optional ByVal withMeter As Boolean = True)
+        My.MyProject.Forms.MVConfig = Nothing
+        PanelExists = False
+        AppInit()
+        MVStartupState.SerPort = Pair.ProgramEnd
+        MVStartupState.MeterAddr = 247
+        My.MyProject.Forms.SerialSupport.init_serial()
+        If withMeter Then My.MyProject.Forms.SerialSupport.open_port() Else ComPortReady = False
+        Startup.tmrCommService.Enabled = True
+        Startup.cboMeterType.SelectedIndex = Startup.cboMeterType.Items.IndexOf(model)
+        raise(Startup.cmdConfig, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Hides the Configure screen (closing it would end the program) and the status popup, and
+    ''' gives the start screen back, for the next test.
+    ''' </summary>
+    Private Sub finish()
+        Config.Visible = False
+        My.MyProject.Forms.frmActStat.Visible = False
+        Startup.Enabled = True
+        Startup.tmrCommService.Enabled = False
+        My.MyProject.Forms.SerialSupport.MeterPort.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Raises a control's event as the user's action would (the control may sit on a tab page that
+    ''' is not shown).
+    ''' </summary>
+    Private Shared Sub raise(ByVal ctl As Object, ByVal onEvent As String, ByVal e As EventArgs)
+        ctl.GetType().GetMethod(onEvent, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(ctl, New Object() {e})
+    End Sub
+
+    Private Shared Sub type_in(ByVal ctl As Control, ByVal keys As String)
+        For Each c As Char In keys
+            raise(ctl, "OnKeyPress", New KeyPressEventArgs(c))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Edits one setting of each kind as the user does: a combo, the rate decimal point and a relay
+    ''' set point that shows it, a relay assignment, a scale table cell, a function key and a digital
+    ''' input.
+    ''' </summary>
+    Private Sub edit(ByVal intensity As Integer, ByVal rateDP As Integer, ByVal assign As Integer, ByVal setPoint As String, _
+                     ByVal scale As String, ByVal fKey As Integer, ByVal digIn As Integer)
+        Config.cboDisplayIntensity.SelectedIndex = intensity
+        Config.cboRateDP.SelectedIndex = rateDP
+        cboRelAssign(0).SelectedIndex = assign
+        txtSetPoint(0).Text = ""
+        type_in(txtSetPoint(0), setPoint)
+        raise(txtSetPoint(0), "OnLeave", EventArgs.Empty)
+        Config.dgvPriVScale.CurrentCell = Config.dgvPriVScale.Rows(0).Cells(1)
+        Config.dgvPriVScale.CurrentCell = Config.dgvPriVScale.Rows(1).Cells(1)
+        type_in(Config.dgvPriVScale, scale & vbCr)
+        cboFKey(0).SelectedIndex = fKey
+        cboDigIn(0).SelectedIndex = digIn
+    End Sub
+
+    ''' <summary>
+    ''' What the edited controls show.
+    ''' </summary>
+    Private Shared Function screen() As String
+        Return String.Join("|", Config.cboDisplayIntensity.Text, Config.cboRateDP.Text, cboRelAssign(0).Text, txtSetPoint(0).Text, _
+                           Config.dgvPriVScale.Rows(1).Cells(1).Value, cboFKey(0).Text, cboDigIn(0).Text)
+    End Function
+
+    <Fact>
+    Public Sub Send_Meter_Data_writes_each_kind_of_setting_and_Get_Meter_Data_reads_it_back()
+        UiThread.Run(Sub()
+                         Try
+                             configure("PD6200")
+                             edit(4, 2, 1, "12.5", "500", 2, 4)
+                             Assert.Equal("5|dddd.dd|Modbus|12.50|500.00|Reset Max|Acknowledge", screen())
+                             raise(Config.butSendMeterData, "OnClick", EventArgs.Empty)
+                             Assert.Equal("Send Complete", Config.txtConfigStatus.Text)
+                             ' Edits that are not sent are replaced by what the meter holds.
+                             edit(0, 0, 0, "3", "7", 0, 0)
+                             raise(Config.butGetMeterData, "OnClick", EventArgs.Empty)
+                             Assert.Equal("Data loaded from meter", Config.txtConfigStatus.Text)
+                             Assert.Equal("5|dddd.dd|Modbus|12.50|500.00|Reset Max|Acknowledge", screen())
+                         Finally
+                             finish()
+                         End Try
+                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' With a password in the meter, Send only shows the password screen; Temporary Unlock sends the
+    ''' password, the data, and the password again.
+    ''' </summary>
+    <Fact>
+    Public Sub Send_with_a_password_in_the_meter_goes_on_only_after_Temporary_Unlock()
+        UiThread.Run(Sub()
+                         Dim pw As Integer
+                         Try
+                             configure("PD6200")
+                             pw = get_dataframe_index("PassWord1")
+                             ActiveData(pw).ByteValue = BitConverter.GetBytes(1234)
+                             Startup.send_block_data(1, "PassWord1")
+                             raise(Config.butSendMeterData, "OnClick", EventArgs.Empty)
+                             Assert.True(My.MyProject.Forms.MVPassword.Visible)
+                             ' Only the password block was read.
+                             Assert.Equal(1, dngNumRequests)
+                             My.MyProject.Forms.MVPassword.txtPassword_1.Text = "1234"
+                             My.MyProject.Forms.MVPassword.butUnlock.PerformClick()
+                             Assert.Equal("Password restored", Config.txtConfigStatus.Text)
+                             Assert.True(dngNumRequests > 4)
+                             Assert.False(My.MyProject.Forms.MVPassword.Visible)
+                         Finally
+                             ActiveData(pw).ByteValue = New Byte(3) {}
+                             Startup.send_block_data(1, "PassWord1")
+                             finish()
+                         End Try
+                     End Sub)
+    End Sub
+End Class
