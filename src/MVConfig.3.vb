@@ -161,9 +161,10 @@ Partial Public Class MVConfig
                 FileGet(2, FileRecCount)
                 ArrEndIndex = get_dataframe_index("END_ARRAY")
 
-                ' The loop runs FileRecCount + 1 times. A file that ends early raises a "read
-                ' beyond" error, which the Catch below treats as a normal end of data.
-                For index3 = 0 To FileRecCount
+                ' The writers store a count two less than the records they write, so the loop
+                ' runs FileRecCount + 2 times. A file that ends early raises a "read beyond" error,
+                ' which the Catch below treats as a normal end of data.
+                For index3 = 0 To FileRecCount + 1
                     ' The END_ARRAY slot is scratch space for each record. With -1, FileGet reads
                     ' from the current file position, after the leading Integer record count.
                     FileGet(2, ActiveData(ArrEndIndex), -1)

@@ -1219,9 +1219,9 @@ CompareStartStop:
             '
             locstr = "END_ARRAY"
             locEndIndex = MVUtilities.get_dataframe_index(locstr)
-            ' The END_ARRAY slot serves as a scratch record. The loop runs from 0 to numRecs, so
-            ' numRecs + 1 records are read.
-            For locRec = 0 To numRecs
+            ' The END_ARRAY slot serves as a scratch record. The writers store a count two less
+            ' than the records they write, so numRecs + 2 records are read.
+            For locRec = 0 To numRecs + 1
                 FileGet(1, ActiveData(locEndIndex))
                 locReg = ActiveData(locEndIndex).Register
                 If locReg = 6404 Then

@@ -158,4 +158,66 @@ Public Class ConfigureTests
                          End Try
                      End Sub)
     End Sub
+    ''' <summary>
+    ''' Answers the next file dialog with this title as a user would: the name typed into the file
+    ''' name box, then Save or Open.
+    ''' </summary>
+    Private Shared Sub answer_dialog(ByVal title As String, ByVal fileName As String)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim dlg As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible And f.Text = title)
+                               If dlg Is Nothing Then Return
+                               t.Dispose()
+                               dlg.Controls.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) And Not c.Text.Contains("*.")).Text = fileName
+                               dlg.Controls.OfType(Of Button).First(Function(b) b.Text = "Save" Or b.Text = "Open").PerformClick()
+                           End Sub
+        t.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Save Defaults, then Configure without a meter: the screen comes back from the default file,
+    ''' with the firmware revision of its last record; Load Defaults and Load Configuration give the
+    ''' saved screen back after other edits. The model's default file is put back as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub Saved_defaults_and_configuration_load_back_the_same_screen()
+        UiThread.Run(Sub()
+                         Dim mvp As String = Path.Combine(Path.GetTempPath(), "cfg" & Guid.NewGuid().ToString("N") & ".MVP")
+                         Dim dft As String = Path.Combine(Application.StartupPath, "Meter Data", "Meter4__Default_file__.dft")
+                         Dim shipped() As Byte = If(File.Exists(dft), File.ReadAllBytes(dft), Nothing)
+                         Dim saved As String
+                         Try
+                             configure("PD6200")
+                             edit(3, 1, 1, "42", "250", 5, 9)
+                             saved = screen()
+                             Config.SaveDefaultsToolStripMenuItem.PerformClick()
+                             Assert.Equal("Default File Saved", Config.txtConfigStatus.Text)
+                             answer_dialog("Save Meter Config File", mvp)
+                             Config.SaveConfigurationToolStripMenuItem.PerformClick()
+                             Assert.True(File.Exists(mvp))
+
+                             configure("PD6200", False)
+                             Assert.Equal("Meter data loaded from Default file", Config.txtConfigStatus.Text)
+                             Assert.Equal(saved, screen())
+                             Assert.Equal("1.234", Config.txtSfwrRev.Text)
+
+                             edit(0, 0, 0, "3", "7", 0, 0)
+                             Config.LoadDefaultsToolStripMenuItem.PerformClick()
+                             Assert.Equal("Meter default data loaded", Config.txtConfigStatus.Text)
+                             Assert.Equal(saved, screen())
+
+                             edit(0, 0, 0, "3", "7", 0, 0)
+                             ActiveData(get_dataframe_index("IntFmwrRev_1")).StrValue = ""
+                             answer_dialog("Read Meter Config File", mvp)
+                             Config.ReadConfigFileToolStripMenuItem.PerformClick()
+                             Assert.Equal("Meter data loaded from file", Config.txtConfigStatus.Text)
+                             Assert.Equal(saved, screen())
+                             Assert.Equal("1234", ActiveData(get_dataframe_index("IntFmwrRev_1")).StrValue)
+                         Finally
+                             finish()
+                             File.Delete(mvp)
+                             If shipped Is Nothing Then File.Delete(dft) Else File.WriteAllBytes(dft, shipped)
+                         End Try
+                     End Sub)
+    End Sub
 End Class
