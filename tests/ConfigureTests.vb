@@ -1,20 +1,31 @@
 ''' <summary>
 ''' A pty pair with the meter stand-in (single-channel seed, address 247) on its meter end, for the
-''' whole of ConfigureTests.
+''' whole of ConfigureTests. The desktop shortcut the program's start makes is removed at the end.
 ''' </summary>
 Public Class ConfigureMeter
     Implements IDisposable
     Public ReadOnly Pair As New StandInPair()
     Private ReadOnly Meter As IDisposable
+    Private Shortcut As String
+    Private ReadOnly HadShortcut As Boolean
 
     Public Sub New()
         Meter = Pair.StartMeter()
+        UiThread.Run(Sub()
+                         AppInit()
+                         Shortcut = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory), MVPAppName & ".lnk")
+                     End Sub)
+        HadShortcut = File.Exists(Shortcut)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        UiThread.Run(Sub() My.MyProject.Forms.SerialSupport.MeterPort.Close())
-        Meter.Dispose()
-        Pair.Dispose()
+        Try
+            UiThread.Run(Sub() My.MyProject.Forms.SerialSupport.MeterPort.Close())
+        Finally
+            Meter.Dispose()
+            Pair.Dispose()
+            If Not HadShortcut Then File.Delete(Shortcut)
+        End Try
     End Sub
 End Class
 
@@ -38,21 +49,24 @@ Public Class ConfigureTests
     End Property
 
     ''' <summary>
-    ''' The program's start as MVStartup_Load does it (AppInit, the serial engine on the saved port,
-    ''' the comm timer), with the port set to the pair's program end; then the model is picked and
-    ''' Configure clicked. The Configure screen is a fresh one each time.
+    ''' The program's start: the start screen, whose Load runs AppInit and starts the serial engine
+    ''' and its timer (the first time; later AppInit is run again), with the port then set to the
+    ''' pair's program end, or left closed; then the model is picked and Configure clicked. The
+    ''' Configure screen is a fresh one each time.
     ''' </summary>
     Private Sub configure(ByVal model As String, Optional ByVal withMeter As Boolean = True)
         My.MyProject.Forms.MVConfig = Nothing
         PanelExists = False
-        AppInit()
+        If Startup.Created Then AppInit() Else Startup.Show()
+        Startup.Visible = True
+        Startup.Enabled = True
         MVStartupState.SerPort = Pair.ProgramEnd
         MVStartupState.MeterAddr = 247
+        My.MyProject.Forms.SerialSupport.MeterPort.Close()
         My.MyProject.Forms.SerialSupport.init_serial()
         If withMeter Then My.MyProject.Forms.SerialSupport.open_port() Else ComPortReady = False
-        Startup.tmrCommService.Enabled = True
         Startup.cboMeterType.SelectedIndex = Startup.cboMeterType.Items.IndexOf(model)
-        raise(Startup.cmdConfig, "OnClick", EventArgs.Empty)
+        Startup.cmdConfig.PerformClick()
     End Sub
 
     ''' <summary>
@@ -62,8 +76,8 @@ Public Class ConfigureTests
     Private Sub finish()
         Config.Visible = False
         My.MyProject.Forms.frmActStat.Visible = False
+        Startup.Visible = False
         Startup.Enabled = True
-        Startup.tmrCommService.Enabled = False
         My.MyProject.Forms.SerialSupport.MeterPort.Close()
     End Sub
 
@@ -217,6 +231,115 @@ Public Class ConfigureTests
                              finish()
                              File.Delete(mvp)
                              If shipped Is Nothing Then File.Delete(dft) Else File.WriteAllBytes(dft, shipped)
+                         End Try
+                     End Sub)
+    End Sub
+    <Fact>
+    Public Sub Menus_Connection_Monitor_About_and_Change_Meter_Type_show_their_screens()
+        UiThread.Run(Sub()
+                         Try
+                             configure("PD6200")
+                             Config.ToolStripMenuItem1.PerformClick()
+                             Assert.True(My.MyProject.Forms.SerialSupport.Visible)
+                             Assert.Equal("Connected", My.MyProject.Forms.SerialSupport.lblConnectStatus.Text)
+                             My.MyProject.Forms.SerialSupport.butOK.PerformClick()
+                             Config.AboutToolStripMenuItem.PerformClick()
+                             Assert.True(My.MyProject.Forms.About.Visible)
+                             My.MyProject.Forms.About.Visible = False
+                             Config.ToolStripMenuItem2.PerformClick()
+                             Assert.True(My.MyProject.Forms.MVMonitor.Visible)
+                             Assert.False(Config.Visible)
+                             My.MyProject.Forms.MVMonitor.Visible = False
+                             Config.Visible = True
+                             Config.Enabled = True
+                             Config.ChangeMeterTypeToolStripMenuItem.PerformClick()
+                             Assert.True(Startup.Visible And Startup.Enabled)
+                             Assert.False(Config.Visible)
+                         Finally
+                             finish()
+                         End Try
+                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Toggled relay and digital output states go to the meter with Force, which puts it in manual
+    ''' mode; Auto takes it out again. Get Meter Data shows what the meter holds. A toggle is given
+    ''' to the handler build_panels attached, as .NET delivers a click (Mono's RadioButton flips
+    ''' itself first even with AutoCheck off, and the handler then flips it back).
+    ''' </summary>
+    <Fact>
+    Public Sub Force_sends_manual_mode_with_the_toggled_outputs_and_Auto_ends_it()
+        UiThread.Run(Sub()
+                         Try
+                             configure("PD6200")
+                             Config.srv_man_Relay_event(radRelayOnOff(1), EventArgs.Empty)
+                             Config.srv_man_DigOut_event(radDOOnOff(2), EventArgs.Empty)
+                             raise(Config.butForceManual, "OnClick", EventArgs.Empty)
+                             Assert.Equal(Color.Yellow, Config.butForceManual.BackColor)
+                             Config.srv_man_Relay_event(radRelayOnOff(1), EventArgs.Empty)
+                             Config.srv_man_DigOut_event(radDOOnOff(2), EventArgs.Empty)
+                             raise(Config.butGetMeterData, "OnClick", EventArgs.Empty)
+                             Assert.Equal({False, True, False, False}, radRelayOnOff.Take(4).Select(Function(r) r.Checked).ToArray())
+                             Assert.Equal({False, False, True, False}, radDOOnOff.Take(4).Select(Function(r) r.Checked).ToArray())
+                             Assert.Equal(Color.Yellow, Config.butForceManual.BackColor)
+                             Assert.True(lblRelayCntrl(1).Enabled)
+
+                             raise(Config.butForceAuto, "OnClick", EventArgs.Empty)
+                             Assert.Equal(Color.LawnGreen, Config.butForceAuto.BackColor)
+                             raise(Config.butGetMeterData, "OnClick", EventArgs.Empty)
+                             Assert.Equal(Color.LawnGreen, Config.butForceAuto.BackColor)
+                             Assert.False(lblRelayCntrl(1).Enabled)
+                         Finally
+                             finish()
+                         End Try
+                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' After the confirm popup's OK the meter is given the Meter Defaults command (the stand-in then
+    ''' goes back to its seed) and read again. The popup saves MVStartup.bin, removed here.
+    ''' </summary>
+    <Fact>
+    Public Sub Set_factory_defaults_resets_the_meter_and_reads_it_again()
+        UiThread.Run(Sub()
+                         Try
+                             configure("PD6200")
+                             Config.cboDisplayIntensity.SelectedIndex = 2
+                             raise(Config.butSendMeterData, "OnClick", EventArgs.Empty)
+                             raise(Config.butSetFactDefs, "OnClick", EventArgs.Empty)
+                             Assert.Equal("Confirm", My.MyProject.Forms.frmActStat.Text)
+                             My.MyProject.Forms.frmActStat.butOK.PerformClick()
+                             Assert.Equal("Data loaded from meter", Config.txtConfigStatus.Text)
+                             Assert.Equal("8", Config.cboDisplayIntensity.Text)
+                         Finally
+                             finish()
+                             File.Delete(Path.Combine(Application.StartupPath, "MVStartup.bin"))
+                         End Try
+                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Relay 1's on delay (one decimal place, 0 to 999.9): the key that would pass 999.9 is refused
+    ''' and the field shows the maximum; a negative entry is raised to 0 when the field is left.
+    ''' </summary>
+    <Fact>
+    Public Sub A_number_field_refuses_a_key_over_its_maximum_and_raises_a_value_under_its_minimum()
+        UiThread.Run(Sub()
+                         Try
+                             configure("PD6200")
+                             txtOnDelay(0).Text = ""
+                             type_in(txtOnDelay(0), "999")
+                             Assert.Equal("999", txtOnDelay(0).Text)
+                             type_in(txtOnDelay(0), "9")
+                             Assert.Equal("999.9", txtOnDelay(0).Text)
+                             txtOnDelay(0).Text = ""
+                             type_in(txtOnDelay(0), "-5")
+                             Assert.Equal("-5", txtOnDelay(0).Text)
+                             raise(txtOnDelay(0), "OnLeave", EventArgs.Empty)
+                             Assert.Equal("0.0", txtOnDelay(0).Text)
+                             Assert.Equal(0, BitConverter.ToInt16(ActiveData(get_dataframe_index("Array R1 OnDelay")).ByteValue, 0))
+                         Finally
+                             finish()
                          End Try
                      End Sub)
     End Sub
