@@ -55,8 +55,7 @@ Public Class ConfigureTests
     ''' Configure screen is a fresh one each time.
     ''' </summary>
     Private Sub configure(ByVal model As String, Optional ByVal withMeter As Boolean = True)
-        My.MyProject.Forms.MVConfig = Nothing
-        PanelExists = False
+        drop_configure()
         If Startup.Created Then AppInit() Else Startup.Show()
         Startup.Visible = True
         Startup.Enabled = True
@@ -70,11 +69,21 @@ Public Class ConfigureTests
     End Sub
 
     ''' <summary>
-    ''' Hides the Configure screen (closing it would end the program) and the status popup, and
-    ''' gives the start screen back, for the next test.
+    ''' Hides the Configure screen (closing it would end the program) and drops it with its panels,
+    ''' as AppInit takes its tab pages by position.
+    ''' </summary>
+    Private Shared Sub drop_configure()
+        Config.Visible = False
+        My.MyProject.Forms.MVConfig = Nothing
+        PanelExists = False
+    End Sub
+
+    ''' <summary>
+    ''' Leaves a fresh Configure screen, hides the status popup and the start screen, enabled again
+    ''' for other tests that use its menu, and closes the port.
     ''' </summary>
     Private Sub finish()
-        Config.Visible = False
+        drop_configure()
         My.MyProject.Forms.frmActStat.Visible = False
         Startup.Visible = False
         Startup.Enabled = True
