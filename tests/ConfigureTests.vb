@@ -352,4 +352,90 @@ Public Class ConfigureTests
                          End Try
                      End Sub)
     End Sub
+    ''' <summary>
+    ''' End would end the test run, so the program runs as its own process here, from a copy of its
+    ''' files (and with its own home for the desktop shortcut), driven with xdotool: Configure on the
+    ''' start screen (no port, so from the default file), then Exit from the File menu or the Exit
+    ''' button. The places to click are taken from the same screens in this process.
+    ''' </summary>
+    <Fact>
+    Public Sub Exit_menu_and_button_save_MVStartup_bin_and_end_the_program()
+        Dim configPlace As Point, exitPlace As Point
+        UiThread.Run(Sub()
+                         Try
+                             configure("PD6200")
+                             configPlace = Startup.cmdConfig.Location + New Size(Startup.cmdConfig.Size.Width \ 2, Startup.cmdConfig.Size.Height \ 2)
+                             exitPlace = Config.butExit.Location + New Size(Config.butExit.Size.Width \ 2, Config.butExit.Size.Height \ 2)
+                         Finally
+                             finish()
+                         End Try
+                     End Sub)
+        For Each byMenu As Boolean In {True, False}
+            Dim dir As String = Path.Combine(Path.GetTempPath(), "mvexit" & Guid.NewGuid().ToString("N"))
+            Dim program As Process = Nothing
+            Try
+                For Each f As String In Directory.GetFiles(Application.StartupPath, "*", SearchOption.AllDirectories)
+                    If f.Contains("MeterViewPro.") Or f.Contains("Stubs.") Or f.Contains("System.") Or f.Contains("PrivateLabel") Or f.Contains("Meter Data") Then
+                        Directory.CreateDirectory(Path.GetDirectoryName(f.Replace(Application.StartupPath, dir)))
+                        File.Copy(f, f.Replace(Application.StartupPath, dir))
+                    End If
+                Next
+                Directory.CreateDirectory(Path.Combine(dir, "Meter Data"))
+                Dim info As New ProcessStartInfo("mono", "MeterViewPro.exe") With {.UseShellExecute = False, .WorkingDirectory = dir}
+                info.EnvironmentVariables("HOME") = dir
+                info.EnvironmentVariables.Remove("LD_PRELOAD")
+                program = Process.Start(info)
+                Dim start As String = main_window("")
+                xdotool("mousemove --window " & start & " " & configPlace.X & " " & configPlace.Y & " click 1")
+                Dim screen As String = main_window(start)
+                If byMenu Then
+                    xdotool("mousemove --window " & screen & " 20 12 click 1")
+                    Threading.Thread.Sleep(500)
+                    xdotool("key Up Return")
+                Else
+                    xdotool("mousemove --window " & screen & " " & exitPlace.X & " " & exitPlace.Y & " click 1")
+                End If
+                Assert.True(program.WaitForExit(20000), "the program did not end")
+                Assert.Equal(0, program.ExitCode)
+                Dim saved As MVSTART_UP
+                ReDim saved.Tags(3), saved.Units(3), saved.Items(3), saved.ItemColor(4)
+                FileOpen(9, Path.Combine(dir, "MVStartup.bin"), OpenMode.Binary)
+                FileGet(9, saved)
+                FileClose(9)
+                Assert.Equal(MeterTypeArray(0).MeterTypeMask, saved.MeterTypeMask)
+                Assert.Equal(IconFileName, saved.LastIconName)
+            Finally
+                If program IsNot Nothing AndAlso Not program.HasExited Then program.Kill()
+                Directory.Delete(dir, True)
+            End Try
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Waits for the program's main window other than the given one: the largest shown window with
+    ''' its title.
+    ''' </summary>
+    Private Shared Function main_window(ByVal notThis As String) As String
+        Dim best As String = ""
+        Dim area, bestArea As Integer
+        For n As Integer = 1 To 200
+            bestArea = 0
+            For Each w As String In xdotool("search --onlyvisible --name ""^" & MVPAppName & "$""").Split(CChar(vbLf))
+                If w = "" Then Continue For
+                Dim g() As String = xdotool("getwindowgeometry --shell " & w).Split(CChar(vbLf))
+                area = CInt(g(3).Substring(6)) * CInt(g(4).Substring(7))
+                If area > bestArea Then best = w : bestArea = area
+            Next
+            If bestArea > 0 And best <> notThis Then Return best
+            Threading.Thread.Sleep(100)
+        Next
+        Throw New TimeoutException("no program window")
+    End Function
+
+    Private Shared Function xdotool(ByVal args As String) As String
+        Dim p As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim output As String = p.StandardOutput.ReadToEnd().Trim()
+        p.WaitForExit()
+        Return output
+    End Function
 End Class
