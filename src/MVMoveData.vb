@@ -263,7 +263,9 @@ Module MVMoveData
 
                         If oRange.Value = 0 Then Exit For
                         If prim_scale = MA_SCALE Then
-                            MVConfig.dgvPrimaryScale.Rows(i).HeaderCell.Value = oRange.Value
+                            ' Row header cells are given text: Mono's take nothing else, and Excel
+                            ' returns the point numbers as Double.
+                            MVConfig.dgvPrimaryScale.Rows(i).HeaderCell.Value = CStr(oRange.Value)
                             oRange = CType(oSheet.Cells(RateStartRow, 2), Excel.Range)
                             MVConfig.dgvPrimaryScale.Rows(i).Cells(0).Value = oRange.Value
                             ' For a table whose first display entry is at index j, ActiveData
@@ -283,7 +285,7 @@ Module MVMoveData
                             ScaleDisplay = CStr(MVConfig.dgvPrimaryScale.Rows(0).Cells(1).Value)
 
                         Else
-                            MVConfig.dgvPriVScale.Rows(i).HeaderCell.Value = oRange.Value
+                            MVConfig.dgvPriVScale.Rows(i).HeaderCell.Value = CStr(oRange.Value)
                             oRange = CType(oSheet.Cells(RateStartRow, 2), Excel.Range)
                             MVConfig.dgvPriVScale.Rows(i).Cells(0).Value = CStr(oRange.Value)
                             ActiveData(j + i + 32).StrValue = CStr(oRange.Value)
@@ -420,7 +422,7 @@ Module MVMoveData
                                     Exit For
                                 End If
                                 If PV2_flag = MA_SCALE Then
-                                    MVConfig.dgvPV2Scale.Rows(i).HeaderCell.Value = oRange.Value
+                                    MVConfig.dgvPV2Scale.Rows(i).HeaderCell.Value = CStr(oRange.Value)
                                     oRange = CType(oSheet.Cells(RateStartRow, 2), Excel.Range)
                                     MVConfig.dgvPV2Scale.Rows(i).Cells(0).Value = oRange.Value
                                     ' Here the input values sit num_file_points entries after the
@@ -435,7 +437,7 @@ Module MVMoveData
                                     ActiveData(pv2_scale + i).ByteValue = BitConverter.GetBytes(CType(oRange.Value, Single))
 
                                 Else
-                                    MVConfig.dgvPV2VScale.Rows(i).HeaderCell.Value = oRange.Value
+                                    MVConfig.dgvPV2VScale.Rows(i).HeaderCell.Value = CStr(oRange.Value)
                                     oRange = CType(oSheet.Cells(RateStartRow, 2), Excel.Range)
                                     MVConfig.dgvPV2VScale.Rows(i).Cells(0).Value = oRange.Value
                                     ActiveData(pv2_scale + i + num_file_points).StrValue = CStr(oRange.Value)
