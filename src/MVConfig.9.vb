@@ -108,6 +108,10 @@ Partial Public Class MVConfig
             rect.Height = rect.Width
             rect.Width = temp
         End If
+        ' Mono places printed text in points (1/72 inch) whatever the page unit, so the page is laid
+        ' out in points; the area, and the tab stops below, are the same hundredths of an inch.
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        rect = New Rectangle(rect.X * 72 \ 100, rect.Y * 72 \ 100, rect.Width * 72 \ 100, rect.Height * 72 \ 100)
 
         Dim charsFitted As Integer
         Dim linesFilled As Integer
@@ -115,9 +119,9 @@ Partial Public Class MVConfig
         Dim tabarray As Single()
 
         printFormat = New StringFormat(StringFormatFlags.LineLimit)
-        ' Each stop after the first is measured from the previous one: 250, then every 100 more,
-        ' in page units.
-        tabarray = New Single() {250, 100, 100, 100}
+        ' Each stop after the first is measured from the previous one: 2.5 inches, then every inch
+        ' more.
+        tabarray = New Single() {180, 72, 72, 72}
         printFormat.SetTabStops(0, tabarray)
 
         'Calculates how much of the string fits on the page
