@@ -283,12 +283,21 @@ Partial Module MVUtilities
                                         "Channel C|16", "Channel C Max|16", "Channel C Min|16", "Gross|6", "Milli Volt|3", "PV %|1"}
             add_frame(Split(field, "|")(0), LNG, Nothing, CByte(Split(field, "|")(1)), PG.AllModels)
         Next
+        ' relay states, bit n for relay n + 1 (set_alarm_status)
+        add_frame("Relay Status", UINT, Nothing, 0, PG.AllModels)
         MonRegisters = mapIndex - liveStart
         n = mapReg
         For Each field In New String() {"Channel A|0", "PV1|0", "Net|0", "Channel A Total|2", "Channel A Grand Total|3", "Channel A Max|4", "Channel A Min|5"}
             k = liveStart + CInt(Split(field, "|")(1))
             mapReg = ActiveTemplate(k).Register
             add_frame(Split(field, "|")(0), LNG, Nothing, ActiveTemplate(k).DPPLaces, PG.AllModels)
+        Next
+        ' the relay set points of the monitor lists are the relays' SetP registers, in free format
+        For k = 0 To liveStart - 1
+            If InStr(ActiveTemplate(k).Name, "Array R") = 1 And InStr(ActiveTemplate(k).Name, " SetP") <> 0 Then
+                mapReg = ActiveTemplate(k).Register
+                add_frame("Relay " & Mid(ActiveTemplate(k).Name, 8, 1) & " SP", FLT, Nothing, DP_PLACES.DPP_NONE, PG.AllModels)
+            End If
         Next
         mapReg = n
 
