@@ -46,10 +46,12 @@ Public Class MVMonitor
     End Sub
 
     ''' <summary>
-    ''' SSFont is loaded by MVStartup_Load, after this form was created in AppInit.
+    ''' SSFont is loaded by MVStartup_Load, after this form was created in AppInit. The font is made
+    ''' by its family's name, as GetFont also registers it for GDI; a font made from the private
+    ''' collection's family draws no digits under Mono's libgdiplus.
     ''' </summary>
     Private Sub MVMonitor_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim valueFont As New Font(MVStartup.SSFont.Families(0), 40)
+        Dim valueFont As New Font(MVStartup.SSFont.Families(0).Name, 40)
         lblMonValue_1.Font = valueFont
         lblMonValue_2.Font = valueFont
         lblMonValue_3.Font = valueFont

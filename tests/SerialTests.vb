@@ -22,10 +22,11 @@ Public Class StandInPair
     End Sub
 
     ''' <summary>
-    ''' Starts the stand-in with the single-channel seed at address 247; disposing stops it.
+    ''' Starts the stand-in at address 247 with the single-channel seed, or the given one;
+    ''' disposing stops it.
     ''' </summary>
-    Public Function StartMeter() As IDisposable
-        Dim info As New ProcessStartInfo("mono", "MeterStandIn.exe " & MeterEnd & " 247 single.seed") With {.UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
+    Public Function StartMeter(Optional ByVal seed As String = "single.seed") As IDisposable
+        Dim info As New ProcessStartInfo("mono", "MeterStandIn.exe " & MeterEnd & " 247 " & seed) With {.UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
         info.EnvironmentVariables("LD_PRELOAD") = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libptyshim.so")
         Dim meter As Process = Process.Start(info)
         ' It tells once its port is open.
