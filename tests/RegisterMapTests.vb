@@ -2,14 +2,13 @@ Public Class RegisterMapTests
 
     ''' <summary>
     ''' From the program's start, with no port and so no meter, Configure for PD6000 takes the
-    ''' default-file path; with no default file the Configure screen opens on the template's
-    ''' default values.
+    ''' default-file path and opens the Configure screen on the template's default values.
     ''' </summary>
     <Fact>
     Public Sub Configure_without_a_meter_opens_the_screen_on_the_template_defaults()
         UiThread.Run(Sub()
                          Try
-                             Dim f As MVConfig = configure_offline("PD6000", Nothing)
+                             Dim f As MVConfig = configure_offline("PD6000")
                              Assert.True(f.Visible)
                              Assert.Equal("Meter data loaded from Default file", f.txtConfigStatus.Text)
                              Assert.Equal("2", f.cboNumPriPoints.Text)
@@ -25,14 +24,14 @@ Public Class RegisterMapTests
     End Sub
 
     ''' <summary>
-    ''' A dual model opens from the default file that Save Defaults wrote for it, with the Ch B
+    ''' A dual model opens from the default file shipped for it, with the Ch B
     ''' controls placed and the model's totalizer lists in the relays.
     ''' </summary>
     <Fact>
     Public Sub Configure_without_a_meter_opens_a_dual_model_from_its_default_file()
         UiThread.Run(Sub()
                          Try
-                             Dim f As MVConfig = configure_offline("PD6262", 6262)
+                             Dim f As MVConfig = configure_offline("PD6262")
                              Assert.True(f.Visible)
                              Assert.Equal("Default data", f.txtDataFileName.Text)
                              Assert.Equal("2", f.cboNumCHBPoints.Text)
@@ -71,28 +70,15 @@ Public Class RegisterMapTests
 
     ''' <summary>
     ''' Starts the program's state (AppInit), selects the model in the start screen and clicks
-    ''' Configure with the port closed. For a model other than PD6000 the default file that holds
-    ''' its model number is first written by the Save Defaults menu, as after a session with the
-    ''' meter, and removed again at the end.
+    ''' Configure with the port closed.
     ''' </summary>
-    Private Shared Function configure_offline(ByVal model As String, ByVal meterType As Object) As MVConfig
+    Private Shared Function configure_offline(ByVal model As String) As MVConfig
         Dim s As MVStartup = My.MyProject.Forms.MVStartup
-        Dim f As MVConfig = My.MyProject.Forms.MVConfig
-        Dim dft As String = Nothing
         MVUtilities.AppInit()
         MVUtilities.ComPortReady = False
         s.cboMeterType.SelectedIndex = s.cboMeterType.Items.IndexOf(model)
-        dft = Path.Combine(Application.StartupPath, "Meter Data", "Meter" & MVUtilities.MeterTypeArray(s.cboMeterType.SelectedIndex).MeterSelIndex & "__Default_file__.dft")
-        Try
-            If meterType IsNot Nothing Then
-                MVUtilities.ActiveData(MVUtilities.get_dataframe_index("IntMeterType")).ByteValue = BitConverter.GetBytes(CUShort(meterType))
-                click(f, "SaveDefaultsToolStripMenuItem_Click")
-            End If
-            click(s, "cmdConfig_Click")
-        Finally
-            File.Delete(dft)
-        End Try
-        Return f
+        click(s, "cmdConfig_Click")
+        Return My.MyProject.Forms.MVConfig
     End Function
 
     ''' <summary>
