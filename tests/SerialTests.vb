@@ -78,35 +78,10 @@ Public Class SerialTests
     End Property
 
     ''' <summary>
-    ''' A small register map with the identity frames, as init_constants lays them out, and 70 floats.
-    ''' </summary>
-    Private Sub small_map()
-        Dim i As Integer = 0
-        add_frame(i, "MeterModelRes", 1, DATA_TYPES.DT_BYTE)
-        add_frame(i, "RelayCount", 2, DATA_TYPES.DT_BYTE)
-        add_frame(i, "MeterOption", 3, DATA_TYPES.DT_BYTE)
-        add_frame(i, "IntMeterType", 4, DATA_TYPES.DT_UINT)
-        add_frame(i, "Xmit Delay", 5, DATA_TYPES.DT_BYTE)
-        add_frame(i, "Char TO", 6, DATA_TYPES.DT_BYTE)
-        add_frame(i, "Sfwr ID", 1001, DATA_TYPES.DT_STRING)
-        add_frame(i, "Sfwr ID2", 1002, DATA_TYPES.DT_STRING)
-        add_frame(i, "Meter Defaults", 7, DATA_TYPES.DT_UINT, READ_WRITE.RW_WRITEONLY)
-        For n As Integer = 0 To 69
-            add_frame(i, "F" & n, 2000 + 2 * n, DATA_TYPES.DT_FLOAT)
-        Next
-        TotalRegisters = i
-    End Sub
-
-    Private Sub add_frame(ByRef i As Integer, ByVal name As String, ByVal reg As Integer, ByVal format As DATA_TYPES, Optional ByVal rw As READ_WRITE = READ_WRITE.RW_READWRITE)
-        fill_record(i, name, reg, False, format, PROC_TYPE.PT_NONE, rw, "", "", Nothing, "", 0, 0, 0, 0, "", "", "", 0, PRT_SRC.ACT_DATA, False)
-    End Sub
-
-    ''' <summary>
     ''' Sets the engine up as the program's start does, with the port set to the pair's program end.
     ''' </summary>
     Private Sub open_engine(ByVal address As Byte)
         MVUtilities.AppInit()
-        small_map()
         MVStartupState.SerPort = Pair.ProgramEnd
         MVStartupState.MeterAddr = address
         Serial.init_serial()
@@ -116,46 +91,54 @@ Public Class SerialTests
     End Sub
 
     <Fact>
-    Public Sub Read_fills_the_frames_from_the_meter()
+    Public Sub Verify_meter_type_reads_the_identity_of_the_meter()
         Using meter = Pair.StartMeter()
             UiThread.Run(Sub()
                              open_engine(247)
+                             Startup.cboMeterType.SelectedIndex = 3
+                             Assert.Equal("PD6200", MeterTypeArray(3).PDCModel)
                              dngNumRequests = 0
-                             Assert.Equal("Ok", Startup.get_block_data(9, "MeterModelRes"))
-                             ' Registers 1-6 and 1001-1002; the write-only frame is passed over.
+                             Dim status As MVStartup.CHK_MTYPE = Startup.verify_meter_type()
+                             Assert.True(status = MVStartup.CHK_MTYPE.METER_OK Or status = MVStartup.CHK_MTYPE.IO_MISSMATCH)
+                             ' The header (registers 1-8) and the read-only block (1001-1012).
                              Assert.Equal(2, dngNumRequests)
-                             Assert.Equal(1, ActiveData(0).ByteValue(0))
-                             Assert.Equal(&H44, ActiveData(1).ByteValue(0))
-                             Assert.Equal(6200, BitConverter.ToUInt16(ActiveData(3).ByteValue, 0))
-                             Assert.Equal("6200", ActiveData(3).StrValue)
-                             Assert.Equal("62", ActiveData(6).StrValue)
-                             Assert.Equal("01", ActiveData(7).StrValue)
+                             Assert.Equal(&H44, ActiveData(get_dataframe_index("RelayCount")).ByteValue(0))
+                             Assert.Equal("6200", ActiveData(get_dataframe_index("IntMeterType")).StrValue)
+                             Assert.Equal("62", ActiveData(get_dataframe_index("Sfwr ID")).StrValue)
+                             Assert.Equal(1234, BitConverter.ToInt16(ActiveData(get_dataframe_index("IntFmwrRev_1")).ByteValue, 0))
                              Serial.MeterPort.Close()
                          End Sub)
         End Using
     End Sub
 
     <Fact>
-    Public Sub A_write_is_read_back_in_transactions_of_at_most_123_and_125_registers()
+    Public Sub A_scale_table_write_is_read_back_in_transactions_of_at_most_123_and_125_registers()
         Using meter = Pair.StartMeter()
             UiThread.Run(Sub()
                              open_engine(247)
-                             For n As Integer = 0 To 69
-                                 ActiveData(9 + n).ByteValue = BitConverter.GetBytes(CSng(n * 1.5 - 7))
+                             ' Pri MA and Pri V: 128 floats and 2 one-register frames, 258 registers.
+                             Dim first As Integer = get_dataframe_index("Pri MA Disp1")
+                             For n As Integer = 0 To 129
+                                 ActiveData(first + n).ByteValue = BitConverter.GetBytes(CSng(n * 1.5 - 7))
                              Next
                              dngNumRequests = 0
-                             Assert.Equal("Ok", Startup.send_block_data(70, "F0"))
-                             Assert.Equal(2, dngNumRequests)
-                             For n As Integer = 0 To 69
-                                 ActiveData(9 + n).ByteValue = New Byte(20) {}
+                             Assert.Equal("Ok", Startup.send_block_data(130, "Pri MA Disp1"))
+                             Assert.Equal(3, dngNumRequests)
+                             For n As Integer = 0 To 129
+                                 ActiveData(first + n).ByteValue = New Byte(20) {}
                              Next
                              dngNumRequests = 0
-                             Assert.Equal("Ok", Startup.get_block_data(70, "F0"))
-                             Assert.Equal(2, dngNumRequests)
-                             For n As Integer = 0 To 69
-                                 Assert.Equal(CSng(n * 1.5 - 7), BitConverter.ToSingle(ActiveData(9 + n).ByteValue, 0))
+                             Assert.Equal("Ok", Startup.get_block_data(130, "Pri MA Disp1"))
+                             Assert.Equal(3, dngNumRequests)
+                             For n As Integer = 0 To 129
+                                 If n = 64 Or n = 129 Then
+                                     ' USE PRI MA / USE PRI V: one register, the low two bytes.
+                                     Assert.Equal(BitConverter.ToUInt16(BitConverter.GetBytes(CSng(n * 1.5 - 7)), 0), BitConverter.ToUInt16(ActiveData(first + n).ByteValue, 0))
+                                 Else
+                                     Assert.Equal(CSng(n * 1.5 - 7), BitConverter.ToSingle(ActiveData(first + n).ByteValue, 0))
+                                 End If
                              Next
-                             Assert.Equal(CStr(CSng(69 * 1.5 - 7)), ActiveData(78).StrValue)
+                             Assert.Equal(CStr(CSng(128 * 1.5 - 7)), ActiveData(first + 128).StrValue)
                              Serial.MeterPort.Close()
                          End Sub)
         End Using
@@ -235,21 +218,20 @@ Public Class SerialTests
     Public Sub A_received_input_mode_places_the_input_type()
         UiThread.Run(Sub()
                          MVUtilities.AppInit()
-                         Dim i As Integer = 0
-                         add_frame(i, "InputMode", 10, DATA_TYPES.DT_UINT)
-                         add_frame(i, "CHB InputMode", 11, DATA_TYPES.DT_UINT)
+                         Dim i As Integer = get_dataframe_index("InputMode")
+                         Dim j As Integer = get_dataframe_index("CHB InputMode")
                          NoControlFix = True
-                         ActiveData(0).ByteValue(1) = &H23 : ActiveData(0).ByteValue(0) = &H80
-                         Serial.second_process(SerialSupport.XR_FLAG.REC_FLAG, 0)
+                         ActiveData(i).ByteValue(1) = &H23 : ActiveData(i).ByteValue(0) = &H80
+                         Serial.second_process(SerialSupport.XR_FLAG.REC_FLAG, i)
                          Assert.True(Config.radTCType.Checked)
                          Assert.Equal(1, Config.cboDegC_F.SelectedIndex)
                          Assert.Equal("TC Type", Config.lblSensorType.Text)
-                         ActiveData(0).ByteValue(1) = &H45
-                         Serial.second_process(SerialSupport.XR_FLAG.REC_FLAG, 0)
+                         ActiveData(i).ByteValue(1) = &H45
+                         Serial.second_process(SerialSupport.XR_FLAG.REC_FLAG, i)
                          Assert.Equal(2, Config.cboStarinRange.SelectedIndex)
                          Assert.True(Config.radRatioOff.Checked)
-                         ActiveData(1).ByteValue(1) = &H11
-                         Serial.second_process(SerialSupport.XR_FLAG.REC_FLAG, 1)
+                         ActiveData(j).ByteValue(1) = &H11
+                         Serial.second_process(SerialSupport.XR_FLAG.REC_FLAG, j)
                          Assert.True(Config.radCHBCurrentInput.Checked)
                          NoControlFix = False
                      End Sub)
