@@ -337,6 +337,8 @@ Public Class SerialSupport
             End If
             pos = pos + 2 * frame_width(frame)
             ActiveData(frame).ByteValue = b
+            ' As read_deafult_file does for a file, the revision the Configure screen shows.
+            If ActiveTemplate(frame).Name = "IntFmwrRev_1" Then IntSfwrRev = BitConverter.ToInt16(b, 0)
             Select Case ActiveTemplate(frame).DataFormat
                 Case DATA_TYPES.DT_FLOAT
                     ActiveData(frame).StrValue = CStr(BitConverter.ToSingle(b, 0))

@@ -105,7 +105,7 @@ Public Class SerialTests
                              Assert.Equal(&H44, ActiveData(get_dataframe_index("RelayCount")).ByteValue(0))
                              Assert.Equal("6200", ActiveData(get_dataframe_index("IntMeterType")).StrValue)
                              Assert.Equal("62", ActiveData(get_dataframe_index("Sfwr ID")).StrValue)
-                             Assert.Equal(1234, BitConverter.ToInt16(ActiveData(get_dataframe_index("IntFmwrRev_1")).ByteValue, 0))
+                             Assert.Equal(1234, IntSfwrRev)
                              Serial.MeterPort.Close()
                          End Sub)
         End Using
