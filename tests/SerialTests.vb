@@ -14,7 +14,7 @@ Public Class StandInPair
     Private ReadOnly Socat As Process
 
     Public Sub New()
-        Socat = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & ProgramEnd & " pty,raw,echo=0,link=" & MeterEnd) With {.UseShellExecute = False})
+        Socat = start_tied("socat pty,raw,echo=0,link=" & ProgramEnd & " pty,raw,echo=0,link=" & MeterEnd)
         For i As Integer = 1 To 50
             If File.Exists(ProgramEnd) And File.Exists(MeterEnd) Then Exit For
             Thread.Sleep(100)
@@ -22,33 +22,39 @@ Public Class StandInPair
     End Sub
 
     ''' <summary>
+    ''' Starts a command that is sent TERM once its input closes: on Dispose, or when the test run
+    ''' dies, so nothing is left behind.
+    ''' </summary>
+    Private Shared Function start_tied(ByVal command As String) As Process
+        Dim info As New ProcessStartInfo("sh", "-c '" & command & " & read x; kill $!; wait'") With {.UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
+        info.EnvironmentVariables("LD_PRELOAD") = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libptyshim.so")
+        Return Process.Start(info)
+    End Function
+
+    Private Class Stopper
+        Implements IDisposable
+        Private ReadOnly Tied As Process
+        Public Sub New(ByVal p As Process)
+            Tied = p
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Tied.StandardInput.Close()
+            Tied.WaitForExit()
+        End Sub
+    End Class
+
+    ''' <summary>
     ''' Starts the stand-in with the single-channel seed at address 247; disposing stops it.
     ''' </summary>
     Public Function StartMeter() As IDisposable
-        Dim info As New ProcessStartInfo("mono", "MeterStandIn.exe " & MeterEnd & " 247 single.seed") With {.UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
-        info.EnvironmentVariables("LD_PRELOAD") = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libptyshim.so")
-        Dim meter As Process = Process.Start(info)
+        Dim meter As Process = start_tied("mono MeterStandIn.exe " & MeterEnd & " 247 single.seed")
         ' It tells once its port is open.
         meter.StandardOutput.ReadLine()
         Return New Stopper(meter)
     End Function
 
-    Private Class Stopper
-        Implements IDisposable
-        Private ReadOnly Meter As Process
-        Public Sub New(ByVal p As Process)
-            Meter = p
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Meter.Kill()
-            Meter.WaitForExit()
-        End Sub
-    End Class
-
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' TERM, so socat removes its links.
-        Process.Start("kill", CStr(Socat.Id)).WaitForExit()
-        Socat.WaitForExit()
+        Call New Stopper(Socat).Dispose()
     End Sub
 End Class
 
