@@ -89,7 +89,8 @@ Partial Public Class MVConfig
 
     ''' <summary>
     ''' Toggles one relay's manual state. The radio button and its data byte (0 off, 1 on) are
-    ''' flipped together so they stay in step. Entries run one per relay from "Array M1", chosen by
+    ''' flipped together so they stay in step; the data byte decides, because Mono flips the button
+    ''' itself before the click reaches here. Entries run one per relay from "Array M1", chosen by
     ''' the button's Tag.
     ''' </summary>
     Public Sub srv_man_Relay_event(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -98,7 +99,7 @@ Partial Public Class MVConfig
 
         DInd = get_dataframe_index("Array M1")
         rel_ind = CType(CType(sender, System.Windows.Forms.RadioButton).Tag, Integer)
-        If radRelayOnOff(rel_ind).Checked = True Then
+        If ActiveData(DInd + rel_ind).ByteValue(0) <> 0 Then
             ActiveData(DInd + rel_ind).ByteValue(0) = 0
             radRelayOnOff(rel_ind).Checked = False
         Else
@@ -116,7 +117,7 @@ Partial Public Class MVConfig
 
         DInd = get_dataframe_index("Array D1")
         DO_ind = CType(CType(sender, System.Windows.Forms.RadioButton).Tag, Integer)
-        If radDOOnOff(DO_ind).Checked = True Then
+        If ActiveData(DInd + DO_ind).ByteValue(0) <> 0 Then
             ActiveData(DInd + DO_ind).ByteValue(0) = 0
             radDOOnOff(DO_ind).Checked = False
         Else

@@ -26,10 +26,128 @@ Public Class PanelsTests
                              f.tabConfigure.SelectedIndex = 0
                              Assert.Equal({True, True, True, False, False, False, False, False}, MVUtilities.radRelayOnOff.Take(8).Select(Function(c) c.Visible).ToArray())
                          Finally
-                             ' Hidden, not closed: closing MVConfig saves MVStartup.bin and ends the program.
-                             f.Visible = False
+                             close_configure()
                          End Try
                      End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' On the Configure screen, a set point typed into relay 3, a reset point left, and its
+    ''' assignment, action and fail safe change relay 3's frames only.
+    ''' </summary>
+    <Fact>
+    Public Sub Relay_edits_change_the_relays_own_frames()
+        UiThread.Run(Sub()
+                         Try
+                             configure_offline("PD6000", 6000)
+                             Dim r3 As Integer = MVUtilities.get_dataframe_index("Array R3 Mode")
+                             For Each c As Char In "250"
+                                 raise(MVUtilities.txtSetPoint(2), "OnKeyPress", New KeyPressEventArgs(c))
+                             Next
+                             MVUtilities.cboRelAssign(2).SelectedIndex = 1 ' Modbus: assignment code 3
+                             MVUtilities.cboRelAction(2).SelectedIndex = 6 ' the last action: code 7
+                             raise(MVUtilities.radFSOn(2), "OnClick", EventArgs.Empty)
+                             MVUtilities.txtResetPoint(2).Text = "120"
+                             raise(MVUtilities.txtResetPoint(2), "OnLeave", EventArgs.Empty)
+                             Assert.Equal("250", MVUtilities.txtSetPoint(2).Text)
+                             Assert.Equal({250.0F, 120.0F}, {BitConverter.ToSingle(MVUtilities.ActiveData(r3 + 1).ByteValue, 0), BitConverter.ToSingle(MVUtilities.ActiveData(r3 + 2).ByteValue, 0)})
+                             Assert.Equal(&H80 Or (7 << 3) Or 3, CInt(MVUtilities.ActiveData(r3).ByteValue(0)))
+                             Assert.Equal(0, MVUtilities.ActiveData(r3 - 6).ByteValue(0) Or MVUtilities.ActiveData(r3 + 6).ByteValue(0))
+                             Assert.Equal(0.0F, BitConverter.ToSingle(MVUtilities.ActiveData(r3 + 7).ByteValue, 0))
+                         Finally
+                             close_configure()
+                         End Try
+                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A function key, digital input and digital output choice stores the meter's code for it in
+    ''' that key's or point's frame.
+    ''' </summary>
+    <Fact>
+    Public Sub Function_key_and_digital_IO_choices_store_their_meter_codes()
+        UiThread.Run(Sub()
+                         Try
+                             configure_offline("PD6000", 6000)
+                             MVUtilities.cboFKey(3).SelectedIndex = MVUtilities.cboFKey(3).Items.IndexOf("Capture Tare")
+                             MVUtilities.cboDigIn(7).SelectedIndex = MVUtilities.cboDigIn(7).Items.IndexOf("Menu")
+                             MVUtilities.cboDigOut(4).SelectedIndex = MVUtilities.cboDigOut(4).Items.IndexOf("Alarm 1")
+                             Dim codes = From n In {"Array F3", "Array F4", "Array I8", "Array O5"} Select CInt(MVUtilities.ActiveData(MVUtilities.get_dataframe_index(n)).ByteValue(0))
+                             Assert.Equal({0, 13, 1, 11}, codes.ToArray())
+                         Finally
+                             close_configure()
+                         End Try
+                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Each click on a manual relay or digital output button toggles the button and its frame.
+    ''' </summary>
+    <Fact>
+    Public Sub Manual_buttons_toggle_their_relay_and_output_frames()
+        UiThread.Run(Sub()
+                         Try
+                             configure_offline("PD6000", 6000)
+                             Dim m5 As Integer = MVUtilities.get_dataframe_index("Array M5")
+                             Dim d8 As Integer = MVUtilities.get_dataframe_index("Array D8")
+                             raise(MVUtilities.radRelayOnOff(4), "OnClick", EventArgs.Empty)
+                             raise(MVUtilities.radDOOnOff(7), "OnClick", EventArgs.Empty)
+                             Assert.Equal({1, 1}, {MVUtilities.ActiveData(m5).ByteValue(0), MVUtilities.ActiveData(d8).ByteValue(0)})
+                             Assert.True(MVUtilities.radRelayOnOff(4).Checked And MVUtilities.radDOOnOff(7).Checked)
+                             raise(MVUtilities.radRelayOnOff(4), "OnClick", EventArgs.Empty)
+                             Assert.Equal(0, MVUtilities.ActiveData(m5).ByteValue(0))
+                             Assert.False(MVUtilities.radRelayOnOff(4).Checked)
+                             Assert.Equal(0, MVUtilities.ActiveData(m5 - 1).ByteValue(0))
+                         Finally
+                             close_configure()
+                         End Try
+                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Starts the program's state (AppInit), selects the model in the start screen and clicks
+    ''' Configure with the port closed, which opens the Configure screen on the default data. For a
+    ''' model other than PD6000 the Save Defaults menu first writes the default file with its type.
+    ''' </summary>
+    Private Shared Function configure_offline(ByVal model As String, ByVal meterType As UShort) As MVConfig
+        Dim s As MVStartup = My.MyProject.Forms.MVStartup
+        MVUtilities.AppInit()
+        MVUtilities.ComPortReady = False
+        s.cboMeterType.SelectedIndex = s.cboMeterType.Items.IndexOf(model)
+        Dim dft As String = Path.Combine(Application.StartupPath, "Meter Data", "Meter" & MVUtilities.MeterTypeArray(s.cboMeterType.SelectedIndex).MeterSelIndex & "__Default_file__.dft")
+        Try
+            If meterType <> 6000 Then
+                MVUtilities.ActiveData(MVUtilities.get_dataframe_index("IntMeterType")).ByteValue = BitConverter.GetBytes(meterType)
+                raise(My.MyProject.Forms.MVConfig, "SaveDefaultsToolStripMenuItem_Click", EventArgs.Empty)
+            End If
+            raise(s, "cmdConfig_Click", EventArgs.Empty)
+        Finally
+            File.Delete(dft)
+        End Try
+        Return My.MyProject.Forms.MVConfig
+    End Function
+
+    ''' <summary>
+    ''' Hides the Configure screen (closing it would save MVStartup.bin and end the program) and
+    ''' drops it with the arrays built on it, so that the next test starts on a fresh one.
+    ''' </summary>
+    Private Shared Sub close_configure()
+        My.MyProject.Forms.MVStartup.Enabled = True
+        My.MyProject.Forms.MVConfig.Visible = False
+        My.MyProject.Forms.MVConfig = Nothing
+        MVUtilities.PanelExists = False
+    End Sub
+
+    ''' <summary>
+    ''' Raises an event as the user would: a form's handler (sender, e), or a control's On... method.
+    ''' </summary>
+    Private Shared Sub raise(ByVal target As Control, ByVal method As String, ByVal e As EventArgs)
+        Dim args() As Object = IIf(TypeOf target Is Form, New Object() {target, e}, New Object() {e})
+        Try
+            target.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(target, args)
+        Catch ex As Reflection.TargetInvocationException
+            Throw ex.InnerException
+        End Try
     End Sub
 
 End Class
