@@ -39,7 +39,7 @@ Public Class PanelsTests
     Public Sub Relay_edits_change_the_relays_own_frames()
         UiThread.Run(Sub()
                          Try
-                             configure_offline("PD6000", 6000)
+                             configure_offline("PD6000")
                              Dim r3 As Integer = MVUtilities.get_dataframe_index("Array R3 Mode")
                              For Each c As Char In "250"
                                  raise(MVUtilities.txtSetPoint(2), "OnKeyPress", New KeyPressEventArgs(c))
@@ -68,7 +68,7 @@ Public Class PanelsTests
     Public Sub Function_key_and_digital_IO_choices_store_their_meter_codes()
         UiThread.Run(Sub()
                          Try
-                             configure_offline("PD6000", 6000)
+                             configure_offline("PD6000")
                              MVUtilities.cboFKey(3).SelectedIndex = MVUtilities.cboFKey(3).Items.IndexOf("Capture Tare")
                              MVUtilities.cboDigIn(7).SelectedIndex = MVUtilities.cboDigIn(7).Items.IndexOf("Menu")
                              MVUtilities.cboDigOut(4).SelectedIndex = MVUtilities.cboDigOut(4).Items.IndexOf("Alarm 1")
@@ -87,7 +87,7 @@ Public Class PanelsTests
     Public Sub Manual_buttons_toggle_their_relay_and_output_frames()
         UiThread.Run(Sub()
                          Try
-                             configure_offline("PD6000", 6000)
+                             configure_offline("PD6000")
                              Dim m5 As Integer = MVUtilities.get_dataframe_index("Array M5")
                              Dim d8 As Integer = MVUtilities.get_dataframe_index("Array D8")
                              raise(MVUtilities.radRelayOnOff(4), "OnClick", EventArgs.Empty)
@@ -106,24 +106,14 @@ Public Class PanelsTests
 
     ''' <summary>
     ''' Starts the program's state (AppInit), selects the model in the start screen and clicks
-    ''' Configure with the port closed, which opens the Configure screen on the default data. For a
-    ''' model other than PD6000 the Save Defaults menu first writes the default file with its type.
+    ''' Configure with the port closed, which opens the Configure screen on the model's default file.
     ''' </summary>
-    Private Shared Function configure_offline(ByVal model As String, ByVal meterType As UShort) As MVConfig
+    Private Shared Function configure_offline(ByVal model As String) As MVConfig
         Dim s As MVStartup = My.MyProject.Forms.MVStartup
         MVUtilities.AppInit()
         MVUtilities.ComPortReady = False
         s.cboMeterType.SelectedIndex = s.cboMeterType.Items.IndexOf(model)
-        Dim dft As String = Path.Combine(Application.StartupPath, "Meter Data", "Meter" & MVUtilities.MeterTypeArray(s.cboMeterType.SelectedIndex).MeterSelIndex & "__Default_file__.dft")
-        Try
-            If meterType <> 6000 Then
-                MVUtilities.ActiveData(MVUtilities.get_dataframe_index("IntMeterType")).ByteValue = BitConverter.GetBytes(meterType)
-                raise(My.MyProject.Forms.MVConfig, "SaveDefaultsToolStripMenuItem_Click", EventArgs.Empty)
-            End If
-            raise(s, "cmdConfig_Click", EventArgs.Empty)
-        Finally
-            File.Delete(dft)
-        End Try
+        raise(s, "cmdConfig_Click", EventArgs.Empty)
         Return My.MyProject.Forms.MVConfig
     End Function
 
