@@ -95,7 +95,7 @@ Partial Public Class MVConfig
         dgvPrimaryScale.RowTemplate.DefaultCellStyle.SelectionBackColor = System.Drawing.SystemColors.Highlight
         dgvPrimaryScale.RowTemplate.DefaultCellStyle.SelectionForeColor = System.Drawing.Color.White
         dgvPrimaryScale.RowTemplate.DefaultCellStyle.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
-        dgvPrimaryScale.RowTemplate.Height = 16
+        dgvPrimaryScale.RowTemplate.Height = 18
         dgvPrimaryScale.RowTemplate.ReadOnly = True
         dgvPrimaryScale.RowTemplate.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         dgvPrimaryScale.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
@@ -151,7 +151,7 @@ Partial Public Class MVConfig
         dgvPV2Scale.RowTemplate.DefaultCellStyle.SelectionBackColor = System.Drawing.SystemColors.MenuHighlight
         dgvPV2Scale.RowTemplate.DefaultCellStyle.SelectionForeColor = System.Drawing.Color.White
         dgvPV2Scale.RowTemplate.DefaultCellStyle.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
-        dgvPV2Scale.RowTemplate.Height = 16
+        dgvPV2Scale.RowTemplate.Height = 18
         dgvPV2Scale.RowTemplate.ReadOnly = True
         dgvPV2Scale.RowTemplate.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         dgvPV2Scale.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
@@ -205,7 +205,7 @@ Partial Public Class MVConfig
         dgvPV2VScale.RowTemplate.DefaultCellStyle.SelectionBackColor = System.Drawing.SystemColors.MenuHighlight
         dgvPV2VScale.RowTemplate.DefaultCellStyle.SelectionForeColor = System.Drawing.Color.White
         dgvPV2VScale.RowTemplate.DefaultCellStyle.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
-        dgvPV2VScale.RowTemplate.Height = 16
+        dgvPV2VScale.RowTemplate.Height = 18
         dgvPV2VScale.RowTemplate.ReadOnly = True
         dgvPV2VScale.RowTemplate.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         dgvPV2VScale.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
@@ -341,7 +341,7 @@ Partial Public Class MVConfig
         dgvPriVScale.RowTemplate.DefaultCellStyle.SelectionBackColor = System.Drawing.SystemColors.Highlight
         dgvPriVScale.RowTemplate.DefaultCellStyle.SelectionForeColor = System.Drawing.Color.White
         dgvPriVScale.RowTemplate.DefaultCellStyle.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
-        dgvPriVScale.RowTemplate.Height = 16
+        dgvPriVScale.RowTemplate.Height = 18
         dgvPriVScale.RowTemplate.ReadOnly = True
         dgvPriVScale.RowTemplate.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         dgvPriVScale.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
