@@ -1,7 +1,7 @@
 Public Class StartTests
 
     <Fact>
-    Public Sub AppInit_fills_the_meter_types_and_titles_from_the_ini()
+    Public Sub AppInit_fills_the_meter_types_and_titles_from_the_ini_and_About_shows_them()
         UiThread.Run(Sub()
                          MVUtilities.AppInit()
                          Dim ini As String() = File.ReadAllLines(Path.Combine(Application.StartupPath, "PrivateLabel", "MVPDefinitions.ini"))
@@ -10,6 +10,13 @@ Public Class StartTests
                          Assert.Equal(labels, My.MyProject.Forms.MVStartup.cboMeterType.Items.Cast(Of Object).Select(Function(o) CStr(o)).ToList())
                          Assert.Equal(appName, My.MyProject.Forms.MVStartup.Text)
                          Assert.Equal(appName & " Serial Setup", My.MyProject.Forms.SerialSupport.Text)
+                         ' About, from the start screen's menu, shows the name and the version
+                         My.MyProject.Forms.MVStartup.AboutToolStripMenuItem.PerformClick()
+                         Assert.True(My.MyProject.Forms.About.Visible)
+                         Assert.Equal(appName, My.MyProject.Forms.About.Text)
+                         Assert.Contains(MVUtilities.MVP_VERSION, My.MyProject.Forms.About.Controls.Cast(Of Control).Select(Function(c) c.Text))
+                         My.MyProject.Forms.About.Close()
+                         Assert.False(My.MyProject.Forms.About.Visible)
                      End Sub)
     End Sub
 
