@@ -182,22 +182,6 @@ Public Class ConfigureTests
                      End Sub)
     End Sub
     ''' <summary>
-    ''' Answers the next file dialog with this title as a user would: the name typed into the file
-    ''' name box, then Save or Open.
-    ''' </summary>
-    Private Shared Sub answer_dialog(ByVal title As String, ByVal fileName As String)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               Dim dlg As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible And f.Text = title)
-                               If dlg Is Nothing Then Return
-                               t.Dispose()
-                               dlg.Controls.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) And Not c.Text.Contains("*.")).Text = fileName
-                               dlg.Controls.OfType(Of Button).First(Function(b) b.Text = "Save" Or b.Text = "Open").PerformClick()
-                           End Sub
-        t.Start()
-    End Sub
-
-    ''' <summary>
     ''' Save Defaults, then Configure without a meter: the screen comes back from the default file,
     ''' with the firmware revision of its last record; Load Defaults and Load Configuration give the
     ''' saved screen back after other edits. The model's default file is put back as it was.
@@ -215,8 +199,9 @@ Public Class ConfigureTests
                              saved = screen()
                              Config.SaveDefaultsToolStripMenuItem.PerformClick()
                              Assert.Equal("Default File Saved", Config.txtConfigStatus.Text)
-                             answer_dialog("Save Meter Config File", mvp)
-                             Config.SaveConfigurationToolStripMenuItem.PerformClick()
+                             Using accept_file_dialog("Save Meter Config File", mvp)
+                                 Config.SaveConfigurationToolStripMenuItem.PerformClick()
+                             End Using
                              Assert.True(File.Exists(mvp))
 
                              configure("PD6200", False)
@@ -231,8 +216,9 @@ Public Class ConfigureTests
 
                              edit(0, 0, 0, "3", "7", 0, 0)
                              ActiveData(get_dataframe_index("IntFmwrRev_1")).StrValue = ""
-                             answer_dialog("Read Meter Config File", mvp)
-                             Config.ReadConfigFileToolStripMenuItem.PerformClick()
+                             Using accept_file_dialog("Read Meter Config File", mvp)
+                                 Config.ReadConfigFileToolStripMenuItem.PerformClick()
+                             End Using
                              Assert.Equal("Meter data loaded from file", Config.txtConfigStatus.Text)
                              Assert.Equal(saved, screen())
                              Assert.Equal("1234", ActiveData(get_dataframe_index("IntFmwrRev_1")).StrValue)

@@ -6,16 +6,15 @@ Imports System.IO.Ports
 ''' and write multiple registers (16), from a memory of 65536 registers that starts at 0 and is
 ''' seeded from a file of "register=value" lines (a value is a number, &amp;H hex, or two
 ''' characters in quotes for one DT_STRING register). What is written is read back later, except that
-''' &amp;HFF00 written to the Meter Defaults command register puts every register back to the seed, as a
-''' factory reset. A request with a bad CRC or for another address gets no answer, as on a real bus.
+''' &amp;HFF00 written on its own to one register, which is how the program sends its Meter Defaults
+''' command, puts every register back to the seed, as a factory reset. A request with a bad CRC or for
+''' another address gets no answer, as on a real bus.
 ''' Start: mono MeterStandIn.exe PORT ADDRESS [SEEDFILE]
 ''' </summary>
 Module MeterStandIn
     Private Registers(65535) As UShort
     Private Address As Byte
     Private SeedFile As String = ""
-    ' The "Meter Defaults" command frame of the program's register map (init_constants).
-    Private Const METER_DEFAULTS_REG As Integer = 1064
 
     Sub Main(ByVal args() As String)
         Dim port As New SerialPort(args(0), 9600, Parity.None, 8, StopBits.One)
@@ -98,7 +97,7 @@ Module MeterStandIn
                     Registers(start + i) = CUShort(request(7 + 2 * i) * 256 + request(8 + 2 * i))
                 Next
                 reply.AddRange(New Byte() {16, request(2), request(3), request(4), request(5)})
-                If start = METER_DEFAULTS_REG And Registers(start) = &HFF00 Then load_seed()
+                If count = 1 And Registers(start) = &HFF00 Then load_seed()
             End If
         Else
             reply.AddRange(New Byte() {CByte(request(1) Or &H80), 1})
