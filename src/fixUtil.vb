@@ -813,14 +813,14 @@ Module fixUtil
         If Meter_Options(16) = True Then
             If locIndex = get_dataframe_index("CH3 AoutOutput_1") Then
                 If MVConfig.txtCH3AoutOutput_2.Text = tstControl.Text Then
-                    tstControl.Text = LastCH1AoutO1
+                    tstControl.Text = LastCH3AoutO1
                     MVConfig.txtConfigStatus.Text = "Aout Scale error"
                     MVConfig.start_stat_TO(1500)
                     Return textStrLen
                 End If
             ElseIf locIndex = get_dataframe_index("CH3 AoutOutput_2") Then
                 If MVConfig.txtCH3AoutOutput_1.Text = tstControl.Text Then
-                    tstControl.Text = LastCH1AoutO2
+                    tstControl.Text = LastCH3AoutO2
                     MVConfig.txtConfigStatus.Text = "Aout Scale error"
                     MVConfig.start_stat_TO(1500)
                     Return textStrLen

@@ -339,6 +339,30 @@ Public Class ConfigureTests
                      End Sub)
     End Sub
     ''' <summary>
+    ''' The two points of an analog output may not have the same output: a third-output entry equal
+    ''' to the other point goes back to that field's own last value (the meter has all three outputs).
+    ''' </summary>
+    <Fact>
+    Public Sub An_equal_output_point_of_the_third_analog_output_goes_back_to_its_own_last_value()
+        UiThread.Run(Sub()
+                         Try
+                             configure("PD6200")
+                             MeterOption = MeterOption Or 1 Or 8 Or 16
+                             For Each entry In {New With {.Box = Config.txtCH3AoutOutput_1, .Keys = "5"}, New With {.Box = Config.txtCH3AoutOutput_2, .Keys = "20"}, _
+                                                New With {.Box = Config.txtCH3AoutOutput_1, .Keys = "20"}}
+                                 entry.Box.Text = ""
+                                 type_in(entry.Box, entry.Keys)
+                                 raise(entry.Box, "OnLeave", EventArgs.Empty)
+                             Next
+                             Assert.Equal("Aout Scale error", Config.txtConfigStatus.Text)
+                             Assert.Equal("5.000", Config.txtCH3AoutOutput_1.Text)
+                         Finally
+                             finish()
+                         End Try
+                     End Sub)
+    End Sub
+
+    ''' <summary>
     ''' End would end the test run, so the program runs as its own process here, from a copy of its
     ''' files (and with its own home for the desktop shortcut), driven with xdotool: Configure on the
     ''' start screen (no port, so from the default file), then Exit from the File menu or the Exit
