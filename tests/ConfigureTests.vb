@@ -91,6 +91,20 @@ Public Class ConfigureTests
     End Sub
 
     ''' <summary>
+    ''' Runs a test on a Configure screen opened with the meter, and leaves a fresh one after it.
+    ''' </summary>
+    Private Sub with_meter(ByVal body As Action)
+        UiThread.Run(Sub()
+                         Try
+                             configure("PD6200")
+                             body()
+                         Finally
+                             finish()
+                         End Try
+                     End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Raises a control's event as the user's action would (the control may sit on a tab page that
     ''' is not shown).
     ''' </summary>
@@ -134,22 +148,17 @@ Public Class ConfigureTests
 
     <Fact>
     Public Sub Send_Meter_Data_writes_each_kind_of_setting_and_Get_Meter_Data_reads_it_back()
-        UiThread.Run(Sub()
-                         Try
-                             configure("PD6200")
-                             edit(4, 2, 1, "12.5", "500", 2, 4)
-                             Assert.Equal("5|dddd.dd|Modbus|12.50|500.00|Reset Max|Acknowledge", screen())
-                             raise(Config.butSendMeterData, "OnClick", EventArgs.Empty)
-                             Assert.Equal("Send Complete", Config.txtConfigStatus.Text)
-                             ' Edits that are not sent are replaced by what the meter holds.
-                             edit(0, 0, 0, "3", "7", 0, 0)
-                             raise(Config.butGetMeterData, "OnClick", EventArgs.Empty)
-                             Assert.Equal("Data loaded from meter", Config.txtConfigStatus.Text)
-                             Assert.Equal("5|dddd.dd|Modbus|12.50|500.00|Reset Max|Acknowledge", screen())
-                         Finally
-                             finish()
-                         End Try
-                     End Sub)
+        with_meter(Sub()
+                       edit(4, 2, 1, "12.5", "500", 2, 4)
+                       Assert.Equal("5|dddd.dd|Modbus|12.50|500.00|Reset Max|Acknowledge", screen())
+                       raise(Config.butSendMeterData, "OnClick", EventArgs.Empty)
+                       Assert.Equal("Send Complete", Config.txtConfigStatus.Text)
+                       ' Edits that are not sent are replaced by what the meter holds.
+                       edit(0, 0, 0, "3", "7", 0, 0)
+                       raise(Config.butGetMeterData, "OnClick", EventArgs.Empty)
+                       Assert.Equal("Data loaded from meter", Config.txtConfigStatus.Text)
+                       Assert.Equal("5|dddd.dd|Modbus|12.50|500.00|Reset Max|Acknowledge", screen())
+                   End Sub)
     End Sub
 
     ''' <summary>
@@ -231,29 +240,24 @@ Public Class ConfigureTests
     End Sub
     <Fact>
     Public Sub Menus_Connection_Monitor_About_and_Change_Meter_Type_show_their_screens()
-        UiThread.Run(Sub()
-                         Try
-                             configure("PD6200")
-                             Config.ToolStripMenuItem1.PerformClick()
-                             Assert.True(My.MyProject.Forms.SerialSupport.Visible)
-                             Assert.Equal("Connected", My.MyProject.Forms.SerialSupport.lblConnectStatus.Text)
-                             My.MyProject.Forms.SerialSupport.butOK.PerformClick()
-                             Config.AboutToolStripMenuItem.PerformClick()
-                             Assert.True(My.MyProject.Forms.About.Visible)
-                             My.MyProject.Forms.About.Visible = False
-                             Config.ToolStripMenuItem2.PerformClick()
-                             Assert.True(My.MyProject.Forms.MVMonitor.Visible)
-                             Assert.False(Config.Visible)
-                             My.MyProject.Forms.MVMonitor.Visible = False
-                             Config.Visible = True
-                             Config.Enabled = True
-                             Config.ChangeMeterTypeToolStripMenuItem.PerformClick()
-                             Assert.True(Startup.Visible And Startup.Enabled)
-                             Assert.False(Config.Visible)
-                         Finally
-                             finish()
-                         End Try
-                     End Sub)
+        with_meter(Sub()
+                       Config.ToolStripMenuItem1.PerformClick()
+                       Assert.True(My.MyProject.Forms.SerialSupport.Visible)
+                       Assert.Equal("Connected", My.MyProject.Forms.SerialSupport.lblConnectStatus.Text)
+                       My.MyProject.Forms.SerialSupport.butOK.PerformClick()
+                       Config.AboutToolStripMenuItem.PerformClick()
+                       Assert.True(My.MyProject.Forms.About.Visible)
+                       My.MyProject.Forms.About.Visible = False
+                       Config.ToolStripMenuItem2.PerformClick()
+                       Assert.True(My.MyProject.Forms.MVMonitor.Visible)
+                       Assert.False(Config.Visible)
+                       My.MyProject.Forms.MVMonitor.Visible = False
+                       Config.Visible = True
+                       Config.Enabled = True
+                       Config.ChangeMeterTypeToolStripMenuItem.PerformClick()
+                       Assert.True(Startup.Visible And Startup.Enabled)
+                       Assert.False(Config.Visible)
+                   End Sub)
     End Sub
 
     ''' <summary>
@@ -264,30 +268,25 @@ Public Class ConfigureTests
     ''' </summary>
     <Fact>
     Public Sub Force_sends_manual_mode_with_the_toggled_outputs_and_Auto_ends_it()
-        UiThread.Run(Sub()
-                         Try
-                             configure("PD6200")
-                             Config.srv_man_Relay_event(radRelayOnOff(1), EventArgs.Empty)
-                             Config.srv_man_DigOut_event(radDOOnOff(2), EventArgs.Empty)
-                             raise(Config.butForceManual, "OnClick", EventArgs.Empty)
-                             Assert.Equal(Color.Yellow, Config.butForceManual.BackColor)
-                             Config.srv_man_Relay_event(radRelayOnOff(1), EventArgs.Empty)
-                             Config.srv_man_DigOut_event(radDOOnOff(2), EventArgs.Empty)
-                             raise(Config.butGetMeterData, "OnClick", EventArgs.Empty)
-                             Assert.Equal({False, True, False, False}, radRelayOnOff.Take(4).Select(Function(r) r.Checked).ToArray())
-                             Assert.Equal({False, False, True, False}, radDOOnOff.Take(4).Select(Function(r) r.Checked).ToArray())
-                             Assert.Equal(Color.Yellow, Config.butForceManual.BackColor)
-                             Assert.True(lblRelayCntrl(1).Enabled)
+        with_meter(Sub()
+                       Config.srv_man_Relay_event(radRelayOnOff(1), EventArgs.Empty)
+                       Config.srv_man_DigOut_event(radDOOnOff(2), EventArgs.Empty)
+                       raise(Config.butForceManual, "OnClick", EventArgs.Empty)
+                       Assert.Equal(Color.Yellow, Config.butForceManual.BackColor)
+                       Config.srv_man_Relay_event(radRelayOnOff(1), EventArgs.Empty)
+                       Config.srv_man_DigOut_event(radDOOnOff(2), EventArgs.Empty)
+                       raise(Config.butGetMeterData, "OnClick", EventArgs.Empty)
+                       Assert.Equal({False, True, False, False}, radRelayOnOff.Take(4).Select(Function(r) r.Checked).ToArray())
+                       Assert.Equal({False, False, True, False}, radDOOnOff.Take(4).Select(Function(r) r.Checked).ToArray())
+                       Assert.Equal(Color.Yellow, Config.butForceManual.BackColor)
+                       Assert.True(lblRelayCntrl(1).Enabled)
 
-                             raise(Config.butForceAuto, "OnClick", EventArgs.Empty)
-                             Assert.Equal(Color.LawnGreen, Config.butForceAuto.BackColor)
-                             raise(Config.butGetMeterData, "OnClick", EventArgs.Empty)
-                             Assert.Equal(Color.LawnGreen, Config.butForceAuto.BackColor)
-                             Assert.False(lblRelayCntrl(1).Enabled)
-                         Finally
-                             finish()
-                         End Try
-                     End Sub)
+                       raise(Config.butForceAuto, "OnClick", EventArgs.Empty)
+                       Assert.Equal(Color.LawnGreen, Config.butForceAuto.BackColor)
+                       raise(Config.butGetMeterData, "OnClick", EventArgs.Empty)
+                       Assert.Equal(Color.LawnGreen, Config.butForceAuto.BackColor)
+                       Assert.False(lblRelayCntrl(1).Enabled)
+                   End Sub)
     End Sub
 
     ''' <summary>
@@ -296,21 +295,19 @@ Public Class ConfigureTests
     ''' </summary>
     <Fact>
     Public Sub Set_factory_defaults_resets_the_meter_and_reads_it_again()
-        UiThread.Run(Sub()
-                         Try
-                             configure("PD6200")
-                             Config.cboDisplayIntensity.SelectedIndex = 2
-                             raise(Config.butSendMeterData, "OnClick", EventArgs.Empty)
-                             raise(Config.butSetFactDefs, "OnClick", EventArgs.Empty)
-                             Assert.Equal("Confirm", My.MyProject.Forms.frmActStat.Text)
-                             My.MyProject.Forms.frmActStat.butOK.PerformClick()
-                             Assert.Equal("Data loaded from meter", Config.txtConfigStatus.Text)
-                             Assert.Equal("8", Config.cboDisplayIntensity.Text)
-                         Finally
-                             finish()
-                             File.Delete(Path.Combine(Application.StartupPath, "MVStartup.bin"))
-                         End Try
-                     End Sub)
+        Try
+            with_meter(Sub()
+                           Config.cboDisplayIntensity.SelectedIndex = 2
+                           raise(Config.butSendMeterData, "OnClick", EventArgs.Empty)
+                           raise(Config.butSetFactDefs, "OnClick", EventArgs.Empty)
+                           Assert.Equal("Confirm", My.MyProject.Forms.frmActStat.Text)
+                           My.MyProject.Forms.frmActStat.butOK.PerformClick()
+                           Assert.Equal("Data loaded from meter", Config.txtConfigStatus.Text)
+                           Assert.Equal("8", Config.cboDisplayIntensity.Text)
+                       End Sub)
+        Finally
+            File.Delete(Path.Combine(Application.StartupPath, "MVStartup.bin"))
+        End Try
     End Sub
 
     ''' <summary>
@@ -319,24 +316,19 @@ Public Class ConfigureTests
     ''' </summary>
     <Fact>
     Public Sub A_number_field_refuses_a_key_over_its_maximum_and_raises_a_value_under_its_minimum()
-        UiThread.Run(Sub()
-                         Try
-                             configure("PD6200")
-                             txtOnDelay(0).Text = ""
-                             type_in(txtOnDelay(0), "999")
-                             Assert.Equal("999", txtOnDelay(0).Text)
-                             type_in(txtOnDelay(0), "9")
-                             Assert.Equal("999.9", txtOnDelay(0).Text)
-                             txtOnDelay(0).Text = ""
-                             type_in(txtOnDelay(0), "-5")
-                             Assert.Equal("-5", txtOnDelay(0).Text)
-                             raise(txtOnDelay(0), "OnLeave", EventArgs.Empty)
-                             Assert.Equal("0.0", txtOnDelay(0).Text)
-                             Assert.Equal(0, BitConverter.ToInt16(ActiveData(get_dataframe_index("Array R1 OnDelay")).ByteValue, 0))
-                         Finally
-                             finish()
-                         End Try
-                     End Sub)
+        with_meter(Sub()
+                       txtOnDelay(0).Text = ""
+                       type_in(txtOnDelay(0), "999")
+                       Assert.Equal("999", txtOnDelay(0).Text)
+                       type_in(txtOnDelay(0), "9")
+                       Assert.Equal("999.9", txtOnDelay(0).Text)
+                       txtOnDelay(0).Text = ""
+                       type_in(txtOnDelay(0), "-5")
+                       Assert.Equal("-5", txtOnDelay(0).Text)
+                       raise(txtOnDelay(0), "OnLeave", EventArgs.Empty)
+                       Assert.Equal("0.0", txtOnDelay(0).Text)
+                       Assert.Equal(0, BitConverter.ToInt16(ActiveData(get_dataframe_index("Array R1 OnDelay")).ByteValue, 0))
+                   End Sub)
     End Sub
     ''' <summary>
     ''' The two points of an analog output may not have the same output: a third-output entry equal
@@ -344,22 +336,17 @@ Public Class ConfigureTests
     ''' </summary>
     <Fact>
     Public Sub An_equal_output_point_of_the_third_analog_output_goes_back_to_its_own_last_value()
-        UiThread.Run(Sub()
-                         Try
-                             configure("PD6200")
-                             MeterOption = MeterOption Or 1 Or 8 Or 16
-                             For Each entry In {New With {.Box = Config.txtCH3AoutOutput_1, .Keys = "5"}, New With {.Box = Config.txtCH3AoutOutput_2, .Keys = "20"}, _
-                                                New With {.Box = Config.txtCH3AoutOutput_1, .Keys = "20"}}
-                                 entry.Box.Text = ""
-                                 type_in(entry.Box, entry.Keys)
-                                 raise(entry.Box, "OnLeave", EventArgs.Empty)
-                             Next
-                             Assert.Equal("Aout Scale error", Config.txtConfigStatus.Text)
-                             Assert.Equal("5.000", Config.txtCH3AoutOutput_1.Text)
-                         Finally
-                             finish()
-                         End Try
-                     End Sub)
+        with_meter(Sub()
+                       MeterOption = MeterOption Or 1 Or 8 Or 16
+                       For Each entry In {New With {.Box = Config.txtCH3AoutOutput_1, .Keys = "5"}, New With {.Box = Config.txtCH3AoutOutput_2, .Keys = "20"}, _
+                                          New With {.Box = Config.txtCH3AoutOutput_1, .Keys = "20"}}
+                           entry.Box.Text = ""
+                           type_in(entry.Box, entry.Keys)
+                           raise(entry.Box, "OnLeave", EventArgs.Empty)
+                       Next
+                       Assert.Equal("Aout Scale error", Config.txtConfigStatus.Text)
+                       Assert.Equal("5.000", Config.txtCH3AoutOutput_1.Text)
+                   End Sub)
     End Sub
 
     ''' <summary>
@@ -371,15 +358,10 @@ Public Class ConfigureTests
     <Fact>
     Public Sub Exit_menu_and_button_save_MVStartup_bin_and_end_the_program()
         Dim configPlace As Point, exitPlace As Point
-        UiThread.Run(Sub()
-                         Try
-                             configure("PD6200")
-                             configPlace = Startup.cmdConfig.Location + New Size(Startup.cmdConfig.Size.Width \ 2, Startup.cmdConfig.Size.Height \ 2)
-                             exitPlace = Config.butExit.Location + New Size(Config.butExit.Size.Width \ 2, Config.butExit.Size.Height \ 2)
-                         Finally
-                             finish()
-                         End Try
-                     End Sub)
+        with_meter(Sub()
+                       configPlace = Startup.cmdConfig.Location + New Size(Startup.cmdConfig.Size.Width \ 2, Startup.cmdConfig.Size.Height \ 2)
+                       exitPlace = Config.butExit.Location + New Size(Config.butExit.Size.Width \ 2, Config.butExit.Size.Height \ 2)
+                   End Sub)
         For Each byMenu As Boolean In {True, False}
             Dim dir As String = Path.Combine(Path.GetTempPath(), "mvexit" & Guid.NewGuid().ToString("N"))
             Dim program As Process = Nothing
