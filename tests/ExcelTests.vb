@@ -153,28 +153,4 @@ Public Class ExcelTests
     Private Shared Function data_file(ByVal name As String) As String
         Return Path.Combine(Application.StartupPath, "Meter Data", name)
     End Function
-
-    ''' <summary>
-    ''' Starts the program's state (AppInit), selects the model in the start screen and clicks
-    ''' Configure with the port closed, which opens the Configure screen on the model's default file.
-    ''' </summary>
-    Private Shared Sub configure_offline(ByVal model As String)
-        Dim s As MVStartup = My.MyProject.Forms.MVStartup
-        MVUtilities.AppInit()
-        MVUtilities.ComPortReady = False
-        s.cboMeterType.SelectedIndex = s.cboMeterType.Items.IndexOf(model)
-        GetType(MVStartup).GetMethod("cmdConfig_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(s, New Object() {s, EventArgs.Empty})
-    End Sub
-
-    ''' <summary>
-    ''' Hides the Configure screen (closing it would save MVStartup.bin and end the program) and
-    ''' drops it with the arrays built on it, so that the next test starts on a fresh one.
-    ''' </summary>
-    Private Shared Sub close_configure()
-        My.MyProject.Forms.MVStartup.Enabled = True
-        My.MyProject.Forms.MVConfig.Visible = False
-        My.MyProject.Forms.MVConfig = Nothing
-        MVUtilities.PanelExists = False
-    End Sub
-
 End Class

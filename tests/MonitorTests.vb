@@ -293,17 +293,6 @@ Public Class MonitorTests
     End Function
 
     ''' <summary>
-    ''' Runs a form's handler as its control would (the forms' own wiring is by Handles).
-    ''' </summary>
-    Private Shared Sub click(ByVal form As Form, ByVal handler As String)
-        Try
-            form.GetType().GetMethod(handler, Hidden).Invoke(form, {form, EventArgs.Empty})
-        Catch ex As Reflection.TargetInvocationException
-            Throw ex.InnerException
-        End Try
-    End Sub
-
-    ''' <summary>
     ''' A key press on a control, through its KeyPress event.
     ''' </summary>
     Private Shared Sub press(ByVal box As Control, ByVal key As Char)

@@ -67,42 +67,4 @@ Public Class RegisterMapTests
                          Assert.Equal("USE CHB P", MVUtilities.ActiveTemplate(MVUtilities.get_dataframe_index("CHB P Disp1") + 64).Name)
                      End Sub)
     End Sub
-
-    ''' <summary>
-    ''' Starts the program's state (AppInit), selects the model in the start screen and clicks
-    ''' Configure with the port closed.
-    ''' </summary>
-    Private Shared Function configure_offline(ByVal model As String) As MVConfig
-        Dim s As MVStartup = My.MyProject.Forms.MVStartup
-        MVUtilities.AppInit()
-        MVUtilities.ComPortReady = False
-        s.cboMeterType.SelectedIndex = s.cboMeterType.Items.IndexOf(model)
-        click(s, "cmdConfig_Click")
-        Return My.MyProject.Forms.MVConfig
-    End Function
-
-    ''' <summary>
-    ''' Hides the Configure screen and drops it, with the relay arrays built on it, so that later
-    ''' tests start the program on a fresh one: Configure removes tab pages AppInit takes by position.
-    ''' The start screen, which Configure disabled, is enabled again.
-    ''' </summary>
-    Private Shared Sub close_configure()
-        My.MyProject.Forms.MVStartup.Enabled = True
-        My.MyProject.Forms.MVConfig.Visible = False
-        My.MyProject.Forms.MVConfig = Nothing
-        MVUtilities.PanelExists = False
-    End Sub
-
-    ''' <summary>
-    ''' Runs a form's click handler as its control would; the forms are not shown here, so
-    ''' PerformClick would not raise the event.
-    ''' </summary>
-    Private Shared Sub click(ByVal form As Form, ByVal handler As String)
-        Try
-            form.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form, New Object() {form, EventArgs.Empty})
-        Catch ex As Reflection.TargetInvocationException
-            Throw ex.InnerException
-        End Try
-    End Sub
-
 End Class
