@@ -10,5 +10,6 @@ bash stubs/pdf-printer.sh
 bash stubs/MeterStandIn/start-meter.sh "${1:-single.seed}" > /tmp/start-meter.txt
 shim=$(sed -n 's/^LD_PRELOAD=//p' /tmp/start-meter.txt)
 cd src/bin/Debug/net48
-export MONO_IOMAP=all LD_PRELOAD="$shim"
-if [ -n "${DISPLAY:-}" ]; then mono MeterViewPro.exe; else xvfb-run -a -s "-screen 0 1280x1024x24" mono MeterViewPro.exe; fi
+export MONO_IOMAP=all
+if [ -n "${DISPLAY:-}" ]; then env LD_PRELOAD="$shim" mono MeterViewPro.exe
+else xvfb-run -a -s "-screen 0 1280x1024x24" env LD_PRELOAD="$shim" mono MeterViewPro.exe; fi
