@@ -319,31 +319,13 @@ Public Class MVMonitor
     End Sub
 
     ''' <summary>
-    ''' As the Configure screen's Connection menu, marked as opened from the monitor.
+    ''' The Configure screen's Connection menu, marked as opened from the monitor.
     ''' </summary>
     Private Sub ConnectionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConnectionToolStripMenuItem.Click
         If Not (CommCheckisOpen) Then
-            CommCheckisOpen = True
             CommCheckfromMonitor = True
             wait_mon_scan()
-            setup_serial_screen()
-            If ComPortReady Then
-                If (SerialSupport.check_meter_connection) Then
-                    SerialSupport.butOK.Enabled = True
-                    SerialSupport.panConnectDot.BackColor = Color.Green
-                    SerialSupport.lblConnectStatus.Text = "Connected"
-                Else
-                    SerialSupport.butOK.Enabled = False
-                    SerialSupport.panConnectDot.BackColor = Color.Red
-                    SerialSupport.lblConnectStatus.Text = "No Connection"
-                End If
-            Else
-                SerialSupport.butOK.Enabled = False
-                SerialSupport.panConnectDot.BackColor = Color.Red
-                SerialSupport.lblConnectStatus.Text = "No Connection"
-            End If
-            SerialSupport.Visible = True
-            SerialSupport.Enabled = True
+            MVConfig.ToolStripMenuItem1.PerformClick()
         End If
     End Sub
 
