@@ -390,13 +390,19 @@ Partial Module MVUtilities
                           Optional ByVal src As PRT_SRC = PRT_SRC.ACT_DATA, Optional ByVal units As String = "", Optional ByVal crlf As Boolean = False, _
                           Optional ByVal min As Single = -99999, Optional ByVal max As Single = 999999, Optional ByVal proc As PROC_TYPE = PROC_TYPE.PT_NONE)
         fill_record(mapIndex, name, mapReg, False, fmt, proc, mapRW, "", "", obj, def, min, max, dp, RM.RM_ALL, tip, label, units, grp, src, crlf)
-        If mapReg <> 0 Then
-            If fmt = DATA_TYPES.DT_FLOAT Or fmt = DATA_TYPES.DT_LONG Or fmt = DATA_TYPES.DT_ULONG Then
-                mapReg = mapReg + 2
-            Else
-                mapReg = mapReg + 1
-            End If
-        End If
+        If mapReg <> 0 Then mapReg = mapReg + register_width(fmt)
     End Sub
+
+    ''' <summary>
+    ''' The registers a frame of this format takes: two for 32-bit types, one for all others.
+    ''' </summary>
+    Public Function register_width(ByVal fmt As DATA_TYPES) As Integer
+        Select Case fmt
+            Case DATA_TYPES.DT_FLOAT, DATA_TYPES.DT_LONG, DATA_TYPES.DT_ULONG
+                Return 2
+            Case Else
+                Return 1
+        End Select
+    End Function
 
 End Module

@@ -77,6 +77,15 @@ Public Class SerialSupport
     End Sub
 
     ''' <summary>
+    ''' Closes the port, puts the form's choices on it and opens it again.
+    ''' </summary>
+    Private Sub reopen_port()
+        If MeterPort.IsOpen Then MeterPort.Close()
+        set_baud_parity()
+        open_port()
+    End Sub
+
+    ''' <summary>
     ''' Puts the port name (only while the port is closed), baud rate and parity chosen on the form
     ''' onto MeterPort.
     ''' </summary>
@@ -295,16 +304,8 @@ Public Class SerialSupport
         SendStatus = SEND_STATUS.SS_XMIT
     End Sub
 
-    ''' <summary>
-    ''' Two registers for 32-bit types, one for all others.
-    ''' </summary>
     Private Function frame_width(ByVal frame As Integer) As Integer
-        Select Case ActiveTemplate(frame).DataFormat
-            Case DATA_TYPES.DT_FLOAT, DATA_TYPES.DT_LONG, DATA_TYPES.DT_ULONG
-                Return 2
-            Case Else
-                Return 1
-        End Select
+        Return register_width(ActiveTemplate(frame).DataFormat)
     End Function
 
     ''' <summary>
@@ -437,9 +438,7 @@ Public Class SerialSupport
     Private Sub butConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butConnect.Click
         butConnect.Enabled = False
         CurrentMeterAddr = cboMeterID.SelectedIndex + 1
-        If MeterPort.IsOpen Then MeterPort.Close()
-        set_baud_parity()
-        open_port()
+        reopen_port()
         If ComPortReady AndAlso check_meter_connection() Then
             butOK.Enabled = True
             panConnectDot.BackColor = Color.Green
@@ -466,9 +465,7 @@ Public Class SerialSupport
         MVStartupState.MonitorUpdateRate = cboMonitorScanRate.SelectedIndex
         CurrentMeterAddr = MVStartupState.MeterAddr
         LastXmitDelay = MVStartupState.XmitDelay
-        If MeterPort.IsOpen Then MeterPort.Close()
-        set_baud_parity()
-        open_port()
+        reopen_port()
         MeterConnected = ComPortReady
         Me.Visible = False
         CommCheckisOpen = False
@@ -484,9 +481,7 @@ Public Class SerialSupport
         Me.Visible = False
         setup_serial_screen()
         cboSerPort.Text = MVStartupState.SerPort
-        If MeterPort.IsOpen Then MeterPort.Close()
-        set_baud_parity()
-        open_port()
+        reopen_port()
         CommCheckisOpen = False
     End Sub
 
