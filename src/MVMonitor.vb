@@ -198,12 +198,7 @@ Public Class MVMonitor
             data_index = get_dataframe_index(cmdName)
             ActiveData(data_index).ByteValue(0) = 1
             ActiveData(data_index).ByteValue(1) = 0
-            Do
-                result = MVStartup.send_manual_data(1, cmdName)
-                If result = "Ok" Then Exit Do
-                frmActStat.close_retry(result)
-                If ErrorAction = 1 Then Exit Do
-            Loop
+            send_mon_value(cmdName)
         End If
         MonPause = False
     End Sub
