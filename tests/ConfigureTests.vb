@@ -37,17 +37,6 @@ Public Class ConfigureTests
         Pair = m.Pair
     End Sub
 
-    Private Shared ReadOnly Property Startup As MVStartup
-        Get
-            Return My.MyProject.Forms.MVStartup
-        End Get
-    End Property
-    Private Shared ReadOnly Property Config As MVConfig
-        Get
-            Return My.MyProject.Forms.MVConfig
-        End Get
-    End Property
-
     ''' <summary>
     ''' The program's start: the start screen, whose Load runs AppInit and starts the serial engine
     ''' and its timer (the first time; later AppInit is run again), with the port then set to the

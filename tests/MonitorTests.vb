@@ -14,32 +14,6 @@ Public Class MonitorTests
         Pair = p
     End Sub
 
-    Private Shared ReadOnly Property Startup As MVStartup
-        Get
-            Return My.MyProject.Forms.MVStartup
-        End Get
-    End Property
-    Private Shared ReadOnly Property Serial As SerialSupport
-        Get
-            Return My.MyProject.Forms.SerialSupport
-        End Get
-    End Property
-    Private Shared ReadOnly Property Monitor As MVMonitor
-        Get
-            Return My.MyProject.Forms.MVMonitor
-        End Get
-    End Property
-    Private Shared ReadOnly Property Password As MVPassword
-        Get
-            Return My.MyProject.Forms.MVPassword
-        End Get
-    End Property
-    Private Shared ReadOnly Property CustomMon As MVCustomMon
-        Get
-            Return My.MyProject.Forms.MVCustomMon
-        End Get
-    End Property
-
     ''' <summary>
     ''' Monitor shows PV, Max and Min (init_cbo's defaults) from the meter's registers in their
     ''' colours and the seven-segment font, with the relay lights; with the meter gone the scan

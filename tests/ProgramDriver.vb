@@ -1,7 +1,39 @@
 ''' <summary>
-''' Drives the program's screens as a user does, for the tests that need the Configure screen.
+''' Drives the program's screens as a user does: its default form instances, and the Configure screen.
 ''' </summary>
 Public Module ProgramDriver
+
+    ' The program's default form instances (per thread, so read inside UiThread.Run).
+    Public ReadOnly Property Serial As SerialSupport
+        Get
+            Return My.MyProject.Forms.SerialSupport
+        End Get
+    End Property
+    Public ReadOnly Property Startup As MVStartup
+        Get
+            Return My.MyProject.Forms.MVStartup
+        End Get
+    End Property
+    Public ReadOnly Property Config As MVConfig
+        Get
+            Return My.MyProject.Forms.MVConfig
+        End Get
+    End Property
+    Public ReadOnly Property Monitor As MVMonitor
+        Get
+            Return My.MyProject.Forms.MVMonitor
+        End Get
+    End Property
+    Public ReadOnly Property Password As MVPassword
+        Get
+            Return My.MyProject.Forms.MVPassword
+        End Get
+    End Property
+    Public ReadOnly Property CustomMon As MVCustomMon
+        Get
+            Return My.MyProject.Forms.MVCustomMon
+        End Get
+    End Property
 
     ''' <summary>
     ''' Starts the program's state (AppInit), selects the model in the start screen and clicks

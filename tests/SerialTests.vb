@@ -67,23 +67,6 @@ Public Class SerialTests
         Pair = p
     End Sub
 
-    ' The program's default form instances (per thread, so read inside UiThread.Run).
-    Private Shared ReadOnly Property Serial As SerialSupport
-        Get
-            Return My.MyProject.Forms.SerialSupport
-        End Get
-    End Property
-    Private Shared ReadOnly Property Startup As MVStartup
-        Get
-            Return My.MyProject.Forms.MVStartup
-        End Get
-    End Property
-    Private Shared ReadOnly Property Config As MVConfig
-        Get
-            Return My.MyProject.Forms.MVConfig
-        End Get
-    End Property
-
     ''' <summary>
     ''' Sets the engine up as the program's start does, with the port set to the pair's program end.
     ''' </summary>
