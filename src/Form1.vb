@@ -117,5 +117,7 @@ Public Class Form1
             ' Reset so the next print or preview starts again at the first character.
             mCharsPrinted = 0
         End If
+        printFont.Dispose()
+        strFormat.Dispose()
     End Sub
 End Class
