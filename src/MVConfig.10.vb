@@ -36,7 +36,7 @@ Partial Public Class MVConfig
 
     Private Sub txtProgTare_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles txtProgTare.Leave
         Dim m As Integer = fix_DP(txtProgTare, "ProgTareValue")
-        txtBypass.Select(m, 0)
+        txtProgTare.Select(m, 0)
     End Sub
 
     Private Sub txtAZThreshold_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtAZThreshold.KeyPress
@@ -48,7 +48,7 @@ Partial Public Class MVConfig
 
     Private Sub txtAZThreshold_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles txtAZThreshold.Leave
         Dim k As Integer = fix_DP(txtAZThreshold, "AutoZeroThreshold")
-        txtBypass.Select(k, 0)
+        txtAZThreshold.Select(k, 0)
     End Sub
 
     Private Sub radAZOn_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles radAZOn.CheckedChanged
