@@ -92,6 +92,8 @@ Partial Public Class MVConfig
         txtRTDTotal.Enabled = False
         txtFilterValue.Visible = False
         txtFilterValue.Enabled = False
+        lblFilterValue.Visible = False
+        lblFilterValue.Enabled = False
         txtBypass.Visible = False
         txtBypass.Enabled = False
         lblBypass.Visible = False
