@@ -31,6 +31,7 @@ Partial Public Class MVConfig
             ' bytes past the last record of an older, longer file stay in place. FileOpen also
             ' fails if file number 2 is already open elsewhere.
             FileOpen(FileHandle, MVStartup.SaveFileDialog1.FileName, OpenMode.Binary)
+            Try
             ' This count is the first four bytes of the file, ahead of the records. Any reader of
             ' the file must derive the record layout from the same formula.
             FileLen = MaxRegisters + ScaleRegisters + (EndROnly - StartROnly)
@@ -66,11 +67,16 @@ Partial Public Class MVConfig
                 ActiveData(i).Register = ActiveTemplate(i).Register
                 FilePut(FileHandle, ActiveData(i))
             Next i
-            FileClose(FileHandle)
+            Catch ex As Exception
+                frmActStat.action_status("Config File Save Error", 0)
+                Me.txtConfigStatus.Text = "Config File Save Error"
+            Finally
+                FileClose(FileHandle)
+            End Try
 
+            ' This runs only when the dialog was confirmed.
+            MVStartupState.LastFile = MVStartup.SaveFileDialog1.FileName
         End If
-        ' This runs whether or not the dialog was confirmed.
-        MVStartupState.LastFile = MVStartup.SaveFileDialog1.FileName
     End Sub
 
     Private Sub LoadDefaultsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadDefaultsToolStripMenuItem.Click
@@ -119,6 +125,7 @@ Partial Public Class MVConfig
             ' File number 1 is fixed, so this save fails if that number is already open elsewhere.
             FileHandle = 1
             FileOpen(FileHandle, strFileName, OpenMode.Binary)
+            Try
             FileLen = MaxRegisters + ScaleRegisters + (EndROnly - StartROnly)
             FilePut(FileHandle, FileLen)
 
@@ -135,7 +142,9 @@ Partial Public Class MVConfig
                 ActiveData(i).Register = ActiveTemplate(i).Register
                 FilePut(FileHandle, ActiveData(i))
             Next i
-            FileClose(FileHandle)
+            Finally
+                FileClose(FileHandle)
+            End Try
 
 
             frmActStat.action_status("Default File Saved", 0)
