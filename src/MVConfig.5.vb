@@ -297,9 +297,8 @@ Partial Public Class MVConfig
     Private Sub cboDegC_F_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboDegC_F.SelectedIndexChanged
         Dim CB1 As Integer, CB2 As Integer
         Dim WorkVal As Single
-        ' Unlike the other handlers here, this one runs only while NoControlFix is True and does
-        ' nothing otherwise.
-        If NoControlFix = False Then
+        ' Like the other handlers here, nothing is done while NoControlFix is True.
+        If NoControlFix Then
             Exit Sub
         End If
         CB1 = get_dataframe_index("Adjust")
