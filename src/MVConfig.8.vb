@@ -604,7 +604,8 @@ Partial Public Class MVConfig
         frmActStat.action_status("Sending Auto Mode - Please wait", 12000)
         data_index = get_dataframe_index("ManualState")
         ' ManualState is set to 0 in ActiveData before sending. If the send is abandoned, the
-        ' local value stays 0 and set_manual_control is not called.
+        ' previous local value is put back and set_manual_control is not called.
+        Dim old_state As Integer = ActiveData(data_index).ByteValue(0)
         ActiveData(data_index).ByteValue(0) = 0
         Do
             result = MVStartup.send_manual_data(1, "ManualState")
@@ -613,6 +614,7 @@ Partial Public Class MVConfig
             End If
             frmActStat.close_retry(result)
             If ErrorAction = 1 Then
+                ActiveData(data_index).ByteValue(0) = old_state
                 Return
             End If
         Loop
