@@ -147,6 +147,7 @@ Partial Public Class MVConfig
             'for next print
             mStart = 0
         End If
+        PrintFont.Dispose()
 
     End Sub
 
@@ -307,6 +308,7 @@ Partial Public Class MVConfig
     Private Sub dgvPrimaryScale_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles dgvPrimaryScale.PreviewKeyDown
         If e.KeyCode = Keys.Delete Then
             ' The emptied cell is restored from GridCellBackup when the cell is left.
+            GridCellBackup = dgvPrimaryScale.CurrentCell.Value
             dgvPrimaryScale.CurrentCell.Value = ""
         End If
     End Sub
@@ -497,11 +499,11 @@ Partial Public Class MVConfig
         ElseIf (locChar >= 48 And locChar <= 57) Or locChar = 8 Or locChar = 43 Or locChar = 45 Or locChar = 46 Then
             If sLen <> 0 Then
                 If sStart + sLen < Len(locControl.Text) Then
-                    ' Mid with start sLen drops the first sLen - 1 characters, and the typed key
-                    ' then overwrites the new first character. Example: "12.50" with sStart 0 and
-                    ' sLen 2 becomes "2.50", and typing 7 gives "7.50".
-                    locControl.Text = Mid(locControl.Text, sLen)
-                    Mid(locControl.Text, 1, 1) = Chr(locChar)
+                    ' The text before the selection is kept, the last sLen - 1 selected characters
+                    ' are dropped, and the typed key then overwrites the first selected character.
+                    ' Example: "12.50" with sStart 0 and sLen 2 becomes "2.50", and typing 7 gives "7.50".
+                    locControl.Text = Mid(locControl.Text, 1, sStart) & Mid(locControl.Text, sStart + sLen)
+                    Mid(locControl.Text, sStart + 1, 1) = Chr(locChar)
                     chk_limits_2(locControl, locstr, 0)
                     proc_txt = sStart + 1
                 Else
