@@ -565,9 +565,9 @@ Module MVLabelChoices
 
         End If
 
-        ' The array holds one more element than the entries filled below. The final element keeps
-        ' its default of 0.
-        ReDim DigOMBXlate(firstValue.Length + locRelayCount + secondValue.Length + 1 - 1)
+        ' The array holds exactly the entries filled below. The final element is Disable, mapped
+        ' to 0.
+        ReDim DigOMBXlate(firstValue.Length + locRelayCount + secondValue.Length - 1)
         
         As_index = 0
         For idx = 0 To firstValue.Length - 1
