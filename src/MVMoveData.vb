@@ -32,6 +32,13 @@ Module MVMoveData
         Dim CVal As Single, ScaleDisplay As String, LoopCount As Integer
         Dim DPByte As Byte
 
+        Try
+            CreateObject("Excel.Application")
+        Catch ex As Exception
+            frmActStat.action_status("Excel is not installed", 0)
+            Exit Sub
+        End Try
+
         'Start Excel and get Application object
         Dim oExcel As New Excel.Application
         Dim oBook As Excel.Workbook
@@ -39,12 +46,12 @@ Module MVMoveData
         Dim oRange As Excel.Range
         Dim ExcelVers As String
 
-        ' Only versions containing 11.0, 12.0 or 14.0 are accepted. Any other version ends the
+        ' Only versions 11.0 and later are accepted. Any earlier version ends the
         ' import here.
         ExcelVers = oExcel.Application.Version
         write_com_log_string("Excel Ver " & ExcelVers & " open for inport", "Excel")
         'Version 11.0 = 2003, 12.0 = 2007 14.0 = 2010
-        If (InStr(ExcelVers, "11.0") = 0 And InStr(ExcelVers, "12.0") = 0 And InStr(ExcelVers, "14.0") = 0) Then
+        If Val(ExcelVers) < 11 Then
             write_com_log_string("Excel Ver Error", "Excel")
             frmActStat.action_status("Error - Excel 2003 or later required", 0)
             ' The garbage collector runs twice so that wrappers freed by the first pass's
@@ -100,6 +107,8 @@ Module MVMoveData
         Else
 
             MVConfig.txtConfigStatus.Text = "Excel bad meter type error"
+            oExcel.Quit()
+            NAR(oExcel)
             Exit Sub
 
         End If
@@ -125,6 +134,7 @@ Module MVMoveData
                  And ((Not MeterType_DUAL()) Or (MeterType_DUAL() And Not (InStr(ExcelVers, Sht_name) = 0))) Then
 
                 MVConfig.txtConfigStatus.Text = "Loading Excel scales"
+                Try
                 oBook = oExcel.Workbooks.Open(MVStartup.OpenFileDialog1.FileName)
                 ' The data is read only from the worksheet named "Sheet1".
                 oSheet = CType(oBook.Worksheets("Sheet1"), Excel.Worksheet)
@@ -615,6 +625,9 @@ Module MVMoveData
                     If Not MeterType_DUAL() Then MVConfig.cboPV2DP.SelectedIndex = pv2dp_temp Else MVConfig.cboCHBRateDP.SelectedIndex = pv2dp_temp
 
                 End If
+                Catch ex As Exception
+                    MVConfig.txtConfigStatus.Text = "Excel " & ex.Message
+                End Try
                 'Clean up:
 
 
@@ -633,7 +646,7 @@ Module MVMoveData
 
                 ' False closes the workbook without saving, so reading never changes the file on
                 ' disk.
-                oBook.Close(False)
+                If oBook IsNot Nothing Then oBook.Close(False)
 
                 NAR(oBook)
                 oExcel.Workbooks.Close()
@@ -645,10 +658,14 @@ Module MVMoveData
             Else
 
                 MVConfig.txtConfigStatus.Text = "Excel file name error"
+                oExcel.Quit()
+                NAR(oExcel)
 
             End If
         Else
             MVConfig.txtConfigStatus.Text = "Excel file dialog error"
+            oExcel.Quit()
+            NAR(oExcel)
         End If
 
 
@@ -698,7 +715,7 @@ Module MVMoveData
             ExcelVers = oExcel.Application.Version
             write_com_log_string("Excel Ver " & ExcelVers & " open for export", "Excel")
             'Version 11.0 = 2003, 12.0 = 2007 14.0 = 2010
-            If (InStr(ExcelVers, "11.0") = 0 And InStr(ExcelVers, "12.0") = 0 And InStr(ExcelVers, "14.0") = 0) Then
+            If Val(ExcelVers) < 11 Then
                 write_com_log_string("Excel Ver " & ExcelVers & " Error", "Excel")
                 frmActStat.action_status("Error - Excel 2003 or later required", 0)
                 System.GC.Collect()
@@ -957,6 +974,9 @@ Module MVMoveData
         Else
 
             MVConfig.txtConfigStatus.Text = "Excel bad meter type error"
+            oBook.Close(False)
+            oExcel.Quit()
+            NAR(oExcel)
             Exit Sub
 
         End If
