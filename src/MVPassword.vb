@@ -65,9 +65,9 @@ Public Class MVPassword
                 End If
                 'prevent multiple unlocks with PW flag
                 Me.Visible = False
-                ' Closing does not leave the method. Any later flag that is also True still runs
-                ' its own block.
+                ' Closing is followed by leaving the method, so no later flag runs its own block.
                 Me.Close()
+                Exit Sub
             Catch ex As Exception
                 frmActStat.action_status("Error - User must use numeric characters only", 200)
                 txtPWStatus.Text = "Error - User must use numeric characters only"
@@ -111,6 +111,7 @@ Public Class MVPassword
                 'prevent multiple unlocks with PW flag
                 Me.Visible = False
                 Me.Close()
+                Exit Sub
             Catch ex As Exception
                 frmActStat.action_status("Error - User must use numeric characters only", 200)
                 txtPWStatus.Text = "Error - User must use numeric characters only"
@@ -151,6 +152,7 @@ Public Class MVPassword
                 'prevent multiple unlocks with PW flag
                 Me.Visible = False
                 Me.Close()
+                Exit Sub
 
             Catch ex As Exception
                 frmActStat.action_status("Error - User must use numeric characters only", 200)
@@ -192,6 +194,7 @@ Public Class MVPassword
                 'prevent multiple unlocks with PW flag
                 Me.Visible = False
                 Me.Close()
+                Exit Sub
 
             Catch ex As Exception
                 frmActStat.action_status("Error - User must use numeric characters only", 200)
@@ -286,9 +289,9 @@ Public Class MVPassword
             dataindex = get_dataframe_index(sendtext)
 
 
-            ' Only the first stored byte of each slot is tested. A non-zero first byte makes the
+            ' All four stored bytes of each slot are tested. Any non-zero byte makes the
             ' slot require a password.
-            If (ActiveData(dataindex).ByteValue(0) <> 0) Then
+            If (System.BitConverter.ToInt32(ActiveData(dataindex).ByteValue, 0) <> 0) Then
                 'Master password checking
                 PW1Flag = True
                 Me.txtPassword_1.Text = ""
@@ -301,7 +304,7 @@ Public Class MVPassword
                 Me.txtPassword_1.Enabled = False
             End If
             dataindex = dataindex + 1
-            If (ActiveData(dataindex).ByteValue(0) <> 0) Then
+            If (System.BitConverter.ToInt32(ActiveData(dataindex).ByteValue, 0) <> 0) Then
 
                 PW2Flag = True
                 Me.txtPassword_2.Text = ""
@@ -312,7 +315,7 @@ Public Class MVPassword
                 Me.txtPassword_2.Enabled = False
             End If
             dataindex = dataindex + 1
-            If (ActiveData(dataindex).ByteValue(0) <> 0) Then
+            If (System.BitConverter.ToInt32(ActiveData(dataindex).ByteValue, 0) <> 0) Then
 
                 PW3Flag = True
                 Me.txtPassword_3.Text = ""
