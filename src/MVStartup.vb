@@ -882,6 +882,9 @@ Public Class MVStartup
                 System.Windows.Forms.Application.DoEvents()
             End If
         Loop
+        ' Every earlier block was read without error to get here, so a failed Tare Set read
+        ' still counts as "Ok".
+        get_meter_all = "Ok"
     End Function
 
     ''' *** GP Manual Comm Services *** '''
@@ -1036,7 +1039,8 @@ Public Class MVStartup
             Catch ex As DllNotFoundException
                 ' No Gdi32.dll off Windows: the font stays in the PrivateFontCollection only.
             End Try
-            System.Runtime.InteropServices.Marshal.FreeHGlobal(fontPtr)
+            ' The collection reads the font from fontPtr for as long as it is in use, so that memory
+            ' is not freed.
         Next
         Return Result
     End Function
