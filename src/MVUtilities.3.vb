@@ -201,6 +201,8 @@ Partial Module MVUtilities
         MVConfig.panAoutControl.Enabled = False
         MVConfig.panAoutControl.Visible = True '2011-04-20
         MVConfig.lblAoutControl.Enabled = False
+        Static selectMenuRatio As Double = MVConfig.panSelectMenu.Height / MVConfig.panAdvProg.Height
+        MVConfig.panSelectMenu.Height = selectMenuRatio * MVConfig.panAdvProg.Height
         MVConfig.lblAoutControl.Top = 0.379746835443038 * MVConfig.panSelectMenu.Height  ' 2010-10-12
         MVConfig.panAoutControl.Top = 0.4050632911392405 * MVConfig.panSelectMenu.Height
         MVConfig.panBatchUpDn.Enabled = False '2012-07-16 moved up here
@@ -257,6 +259,10 @@ Partial Module MVUtilities
 
         MVConfig.radCurrentInput.Visible = False	
 		MVConfig.radCurrentInput.Visible = False 'turn off at def and turn on in order as appropriate
+        MVConfig.radCurrentInput.Enabled = True
+        MVConfig.radVoltageInput.Enabled = True
+        MVConfig.radCHBCurrentInput.Enabled = True
+        MVConfig.radCHBVoltageInput.Enabled = True
 		
         MVConfig.radVoltageInput.Visible = False
         MVConfig.radVoltageInput.Visible = False
