@@ -150,6 +150,7 @@ Partial Module MVUtilities
             If MeterType_DUAL() = False Then
                 'show PV2 #Points, disable CHB #Points
                 MVConfig.cboNumPV2Points.Visible = True
+                MVConfig.cboNumPV2Points.Enabled = True
                 MVConfig.lblPV2NumbPoints.Visible = True
                 MVConfig.cboNumCHBPoints.Visible = False
                 MVConfig.cboNumCHBPoints.Enabled = False
@@ -160,6 +161,7 @@ Partial Module MVUtilities
                 MVConfig.cboNumPV2Points.Enabled = False
                 MVConfig.lblPV2NumbPoints.Visible = False
                 MVConfig.cboNumCHBPoints.Visible = True
+                MVConfig.cboNumCHBPoints.Enabled = True
                 MVConfig.lblCHBNumbPoints.Visible = True
                 If MeterType_PULSE() Then
                     ' Dual pulse meters narrow panScale to about 0.755 of panProg. Everything
