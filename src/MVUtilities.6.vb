@@ -2404,8 +2404,8 @@ Partial Module MVUtilities
                 S2f_2_2(1) = 14
                 S2f_2_2(2) = 15
                 S2f_2_2(3) = 4
-                S2f_2_2(4) = 20
-                S2f_2_2(5) = 5
+                S2f_2_2(4) = 5
+                S2f_2_2(5) = 20
                 S2f_2_2(6) = 21
                 S2f_2_2(7) = 1
                 S2f_2_2(8) = 2
@@ -2919,8 +2919,9 @@ Partial Module MVUtilities
             If MeterType_DUAL() Then
                 ' PVOffset is the monitor list position of the first Max entry, which comes right
                 ' after the primary and relay setpoint entries. It is 5 when only PV and four
-                ' setpoints precede it, and 7 when two more primary items come first.
-                PVOffset = 7
+                ' setpoints precede it, and 7 when two more primary items come first. Dual
+                ' meters take the length of their primary monitor list.
+                PVOffset = firstMonStr.Length
             ElseIf MeterType_PV() Or MeterType_STRAIN() Then
                 If last_proc_level <> 0 Then
                     PVOffset = 7
