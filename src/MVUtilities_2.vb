@@ -1322,6 +1322,10 @@ CompareStartStop:
             frmActStat.action_status("Default File Saved", 0)
         Catch ex As Exception
             frmActStat.action_status("Default File Save Error", 0)
+            Try
+                FileClose(1)
+            Catch ex2 As Exception
+            End Try
         End Try
     End Sub
     '----------------------------------------------------------------
