@@ -11,6 +11,8 @@ Public Class frmActStat
     End Enum
 
     Dim LocTick As Int32
+    Dim LocFont As Font
+    Dim LocColor As Color
 
     Private Sub frmActStat_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         butActStat.Visible = False
@@ -35,6 +37,7 @@ Public Class frmActStat
         butCloseStat.Visible = True
         butTryAgain.Visible = False
         Me.Text = "Status"
+        restore_style()
 
         txtActStatus.Text = locMess
         ' Places the caret after the text so nothing shows as highlighted.
@@ -63,6 +66,7 @@ Public Class frmActStat
         butCloseStat.Visible = False
         butTryAgain.Visible = False
         Me.Text = "Status"
+        restore_style()
         txtActStatus.Text = locMess
         txtActStatus.Select(Len(locMess), 0)
 
@@ -90,7 +94,11 @@ Public Class frmActStat
         butOK.Visible = False
         butCloseStat.Visible = False
         butTryAgain.Visible = False
-        ' The bold font and red colour stay set, because the other methods do not restore them.
+        ' The bold font and red colour stay set until another method restores the saved ones.
+        If LocFont Is Nothing Then
+            LocFont = txtActStatus.Font
+            LocColor = txtActStatus.ForeColor
+        End If
         txtActStatus.Font = New Font("Microsoft Sans Serif", 12, FontStyle.Bold)
         txtActStatus.ForeColor = Color.Red
         txtActStatus.Text = locMess
@@ -121,6 +129,7 @@ Public Class frmActStat
         butCancel.Visible = True
         butOK.Visible = True
         Me.Text = "Confirm"
+        restore_style()
         txtActStatus.Text = locMess
         txtActStatus.Select(Len(locMess), 0)
 
@@ -146,6 +155,13 @@ Public Class frmActStat
 
     Public Sub action_stat_close()
         Me.Visible = False
+    End Sub
+
+    Private Sub restore_style()
+        If LocFont IsNot Nothing Then
+            txtActStatus.Font = LocFont
+            txtActStatus.ForeColor = LocColor
+        End If
     End Sub
 
     Private Sub butOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butOK.Click
