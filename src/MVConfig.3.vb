@@ -338,15 +338,15 @@ Partial Public Class MVConfig
             jSt = "PassWord1"
             chk = get_dataframe_index(jSt)
             jpw = 0
-            ' The three slots from PassWord1 on are checked. Any nonzero first byte means a
+            ' The three slots from PassWord1 on are checked. Any nonzero stored value means a
             ' password is set. The password form is then shown and nothing is sent from here.
             For i = 0 To 2
-                If (ActiveData(chk + i).ByteValue(0) <> 0) Then
+                If (System.BitConverter.ToInt32(ActiveData(chk + i).ByteValue, 0) <> 0) Then
                     jpw = -1
                     MVPassword.Visible = True
                 End If
             Next
-            ' Data is sent only when all three password bytes are zero.
+            ' Data is sent only when all three password values are zero.
             If jpw = 0 Then
                 Do
                     errloc = MVStartup.send_meter_all
@@ -394,7 +394,7 @@ Partial Public Class MVConfig
         jSt = "PassWord1"
         chk = get_dataframe_index(jSt)
         For i = 0 To 2
-            If (ActiveData(chk + i).ByteValue(0) <> 0) Then
+            If (System.BitConverter.ToInt32(ActiveData(chk + i).ByteValue, 0) <> 0) Then
                 check_PW_set = &H2
                 MVPassword.Visible = True
             End If

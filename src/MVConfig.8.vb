@@ -588,12 +588,12 @@ Partial Public Class MVConfig
             End If
         Loop
         ' PassWord1 and the two entries after it are read as three passwords. zero_pw ends True
-        ' when any first byte is nonzero; MVPassword is then shown and the mode change is not
+        ' when any stored value is nonzero; MVPassword is then shown and the mode change is not
         ' sent.
         pw_index = get_dataframe_index("PassWord1")
         zero_pw = False
         For i = 0 To 2
-            If ActiveData(pw_index + i).ByteValue(0) <> 0 Then
+            If System.BitConverter.ToInt32(ActiveData(pw_index + i).ByteValue, 0) <> 0 Then
                 zero_pw = True
                 MVPassword.Visible = True
             End If

@@ -19,12 +19,12 @@ Partial Public Class MVConfig
             frmActStat.close_retry(Retstr)
             If ErrorAction = 1 Then Exit Sub
         Loop
-        ' The password check looks at the first byte of the three frames starting at PassWord1. If
+        ' The password check looks at the four bytes of the three frames starting at PassWord1. If
         ' any of them is nonzero, the password form is shown and manual mode is not sent.
         locIndex = get_dataframe_index("PassWord1")
         PassWrdFnd = False
         For k = 0 To 2
-            If ActiveData(locIndex + k).ByteValue(0) <> 0 Then
+            If System.BitConverter.ToInt32(ActiveData(locIndex + k).ByteValue, 0) <> 0 Then
                 PassWrdFnd = True
                 MVPassword.Visible = True
             End If
