@@ -34,14 +34,18 @@ Partial Public Class MVConfig
             ' From here locIndex points at ManualState, and set_manual_control receives that index
             ' rather than the PassWord1 one.
             locIndex = get_dataframe_index("ManualState")
-            ' The local ManualState byte is set before sending, so it stays at 1 even if the user
-            ' aborts the retry loop below.
+            ' The local ManualState byte is set before sending. If the user aborts the retry loop
+            ' below, the previous local value is put back.
+            Dim old_state As Integer = ActiveData(locIndex).ByteValue(0)
             ActiveData(locIndex).ByteValue(0) = 1
             Do
                 Retstr = MVStartup.send_manual_data(1, "ManualState")
                 If Retstr = "Ok" Then Exit Do
                 frmActStat.close_retry(Retstr)
-                If ErrorAction = 1 Then Exit Sub
+                If ErrorAction = 1 Then
+                    ActiveData(locIndex).ByteValue(0) = old_state
+                    Exit Sub
+                End If
             Loop
             ' Array M1 is sent only after ManualState reports "Ok". An abort here leaves
             ' ManualState as the only frame that was sent.
@@ -353,6 +357,7 @@ Partial Public Class MVConfig
 
     Private Sub dgvPriVScale_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles dgvPriVScale.PreviewKeyDown
         If e.KeyCode = Keys.Delete Then
+            GridCellBackup = dgvPriVScale.CurrentCell.Value
             dgvPriVScale.CurrentCell.Value = ""
         End If
     End Sub
@@ -406,6 +411,7 @@ Partial Public Class MVConfig
 
     Private Sub dgvPV2Scale_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles dgvPV2Scale.PreviewKeyDown
         If e.KeyCode = Keys.Delete Then
+            GridCellBackup = dgvPV2Scale.CurrentCell.Value
             dgvPV2Scale.CurrentCell.Value = ""
         End If
     End Sub
@@ -454,6 +460,7 @@ Partial Public Class MVConfig
 
     Private Sub dgvPV2VScale_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles dgvPV2VScale.PreviewKeyDown
         If e.KeyCode = Keys.Delete Then
+            GridCellBackup = dgvPV2VScale.CurrentCell.Value
             dgvPV2VScale.CurrentCell.Value = ""
         End If
     End Sub
