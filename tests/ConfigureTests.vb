@@ -152,7 +152,8 @@ Public Class ConfigureTests
 
     ''' <summary>
     ''' With a password in the meter, Send only shows the password screen; Temporary Unlock sends the
-    ''' password, the data, and the password again.
+    ''' password, the data, and the password again. A whole-number password, which the meter keeps as
+    ''' a Single whose low byte is 0, counts as a password too.
     ''' </summary>
     <Fact>
     Public Sub Send_with_a_password_in_the_meter_goes_on_only_after_Temporary_Unlock()
@@ -161,17 +162,19 @@ Public Class ConfigureTests
                          Try
                              configure("PD6200")
                              pw = get_dataframe_index("PassWord1")
-                             ActiveData(pw).ByteValue = BitConverter.GetBytes(1234)
-                             Startup.send_block_data(1, "PassWord1")
-                             raise(Config.butSendMeterData, "OnClick", EventArgs.Empty)
-                             Assert.True(My.MyProject.Forms.MVPassword.Visible)
-                             ' Only the password block was read.
-                             Assert.Equal(1, dngNumRequests)
-                             My.MyProject.Forms.MVPassword.txtPassword_1.Text = "1234"
-                             My.MyProject.Forms.MVPassword.butUnlock.PerformClick()
-                             Assert.Equal("Password restored", Config.txtConfigStatus.Text)
-                             Assert.True(dngNumRequests > 4)
-                             Assert.False(My.MyProject.Forms.MVPassword.Visible)
+                             For Each stored As Byte() In {BitConverter.GetBytes(1234), BitConverter.GetBytes(1234.0F)}
+                                 ActiveData(pw).ByteValue = stored
+                                 Startup.send_block_data(1, "PassWord1")
+                                 raise(Config.butSendMeterData, "OnClick", EventArgs.Empty)
+                                 Assert.True(My.MyProject.Forms.MVPassword.Visible)
+                                 ' Only the password block was read.
+                                 Assert.Equal(1, dngNumRequests)
+                                 My.MyProject.Forms.MVPassword.txtPassword_1.Text = "1234"
+                                 My.MyProject.Forms.MVPassword.butUnlock.PerformClick()
+                                 Assert.Equal("Password restored", Config.txtConfigStatus.Text)
+                                 Assert.True(dngNumRequests > 4)
+                                 Assert.False(My.MyProject.Forms.MVPassword.Visible)
+                             Next
                          Finally
                              ActiveData(pw).ByteValue = New Byte(3) {}
                              Startup.send_block_data(1, "PassWord1")
@@ -301,7 +304,8 @@ Public Class ConfigureTests
 
     ''' <summary>
     ''' Relay 1's on delay (one decimal place, 0 to 999.9): the key that would pass 999.9 is refused
-    ''' and the field shows the maximum; a negative entry is raised to 0 when the field is left.
+    ''' and the field shows the maximum; a negative entry is raised to 0 when the field is left; a key
+    ''' typed over a selection inside the text replaces that selection.
     ''' </summary>
     <Fact>
     Public Sub A_number_field_refuses_a_key_over_its_maximum_and_raises_a_value_under_its_minimum()
@@ -317,6 +321,11 @@ Public Class ConfigureTests
                        raise(txtOnDelay(0), "OnLeave", EventArgs.Empty)
                        Assert.Equal("0.0", txtOnDelay(0).Text)
                        Assert.Equal(0, BitConverter.ToInt16(ActiveData(get_dataframe_index("Array R1 OnDelay")).ByteValue, 0))
+                       ' A key typed over a selection inside the text takes the selection's place.
+                       txtOnDelay(0).Text = "123.4"
+                       txtOnDelay(0).Select(1, 2)
+                       type_in(txtOnDelay(0), "7")
+                       Assert.Equal("17.4", txtOnDelay(0).Text)
                    End Sub)
     End Sub
     ''' <summary>

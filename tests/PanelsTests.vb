@@ -103,4 +103,46 @@ Public Class PanelsTests
                          End Try
                      End Sub)
     End Sub
+
+    ''' <summary>
+    ''' On a temperature meter, choosing degrees F stores InputMode bit 7 and converts the adjust
+    ''' value (tenths) by 1.8.
+    ''' </summary>
+    <Fact>
+    Public Sub A_temperature_unit_choice_is_stored_and_converts_the_adjust_value()
+        UiThread.Run(Sub()
+                         Try
+                             configure_offline("PD7000")
+                             Dim adjust As Integer = MVUtilities.get_dataframe_index("Adjust")
+                             Dim mode As Integer = MVUtilities.get_dataframe_index("InputMode")
+                             MVUtilities.ActiveData(adjust).ByteValue = BitConverter.GetBytes(90)
+                             MVUtilities.ActiveData(mode).ByteValue(0) = MVUtilities.ActiveData(mode).ByteValue(0) And &H7F
+                             set_cbo_index(Config.cboDegC_F, 0)
+                             Config.cboDegC_F.SelectedIndex = 1
+                             Assert.Equal(&H80, MVUtilities.ActiveData(mode).ByteValue(0) And &H80)
+                             Assert.Equal(162, BitConverter.ToInt16(MVUtilities.ActiveData(adjust).ByteValue, 0))
+                         Finally
+                             close_configure()
+                         End Try
+                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Totals turned on for a dual meter add total entries to the monitor list; the monitor's
+    ''' default Max and Min still point at channel A's Max and Min.
+    ''' </summary>
+    <Fact>
+    Public Sub Totals_on_a_dual_meter_keep_the_monitors_Max_and_Min_defaults_on_Max_and_Min()
+        UiThread.Run(Sub()
+                         Try
+                             configure_offline("PD6363")
+                             Config.radTotalEnable.Checked = True
+                             click(Config, "radTotalEnble_Click")
+                             Dim items As ComboBox.ObjectCollection = CustomMon.cboMonItem_1.Items
+                             Assert.Equal({"Channel A Total", "Channel A Max", "Channel A Min"}, {items(3), items(MVUtilities.MVStartupState.Items(1)), items(MVUtilities.MVStartupState.Items(2))})
+                         Finally
+                             close_configure()
+                         End Try
+                     End Sub)
+    End Sub
 End Class
