@@ -1,4 +1,0 @@
-Partial Class MVConfig
-    Inherits System.Windows.Forms.Form
-
-End Class
