@@ -621,11 +621,11 @@ Module MVLabelChoices
         Dim mode As Integer
         Dim localstr As String
         Dim lsb As Byte
-        Dim tempLabelChoices As Boolean
+        Dim savedNoControlFix As Boolean
 
         ' The caller's NoControlFix value is saved here and restored at the end. There is no early
         ' exit, so the restore is always reached.
-        tempLabelChoices = NoControlFix
+        savedNoControlFix = NoControlFix
         NoControlFix = True
 
         ' The eighth character of the name is a 1-based relay digit, and this converts it to a
@@ -709,7 +709,7 @@ Module MVLabelChoices
             End Select
         End If
 
-        NoControlFix = tempLabelChoices
+        NoControlFix = savedNoControlFix
 
     End Sub
 

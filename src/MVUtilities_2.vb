@@ -780,9 +780,9 @@ CompareStartStop:
     ByVal cboIndex As Integer)
         'set the combo box index and fail gracefully
         Dim tstSts As String
-        Dim shitique As Boolean
+        Dim savedNoControlFix As Boolean
         '
-        shitique = NoControlFix
+        savedNoControlFix = NoControlFix
         NoControlFix = True
         Try
             ' An out-of-range index throws. The fallback then selects the first item, or none on
@@ -801,7 +801,7 @@ CompareStartStop:
             MVConfig.txtConfigStatus.Text = tstSts & " Index Error"
         End Try
         '
-        NoControlFix = shitique
+        NoControlFix = savedNoControlFix
     End Sub
     '
     '----------------------------------------------------------------
