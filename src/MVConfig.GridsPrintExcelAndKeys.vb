@@ -24,7 +24,7 @@ Partial Public Class MVConfig
         locIndex = get_dataframe_index("PassWord1")
         PassWrdFnd = False
         For k = 0 To 2
-            If System.BitConverter.ToInt32(ActiveData(locIndex + k).ByteValue, 0) <> 0 Then
+            If password_set(locIndex + k) Then
                 PassWrdFnd = True
                 MVPassword.Visible = True
             End If

@@ -341,7 +341,7 @@ Partial Public Class MVConfig
             ' The three slots from PassWord1 on are checked. Any nonzero stored value means a
             ' password is set. The password form is then shown and nothing is sent from here.
             For i = 0 To 2
-                If (System.BitConverter.ToInt32(ActiveData(chk + i).ByteValue, 0) <> 0) Then
+                If password_set(chk + i) Then
                     jpw = -1
                     MVPassword.Visible = True
                 End If
@@ -394,7 +394,7 @@ Partial Public Class MVConfig
         jSt = "PassWord1"
         chk = get_dataframe_index(jSt)
         For i = 0 To 2
-            If (System.BitConverter.ToInt32(ActiveData(chk + i).ByteValue, 0) <> 0) Then
+            If password_set(chk + i) Then
                 check_PW_set = &H2
                 MVPassword.Visible = True
             End If

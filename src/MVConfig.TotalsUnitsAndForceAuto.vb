@@ -593,7 +593,7 @@ Partial Public Class MVConfig
         pw_index = get_dataframe_index("PassWord1")
         zero_pw = False
         For i = 0 To 2
-            If System.BitConverter.ToInt32(ActiveData(pw_index + i).ByteValue, 0) <> 0 Then
+            If password_set(pw_index + i) Then
                 zero_pw = True
                 MVPassword.Visible = True
             End If

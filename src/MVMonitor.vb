@@ -183,12 +183,12 @@ Public Class MVMonitor
         Select Case monPW
             Case MON_PW.MPW_TARE
                 For i = 0 To 2
-                    If System.BitConverter.ToInt32(ActiveData(pw_index + i).ByteValue, 0) <> 0 Then pw_set = True
+                    If password_set(pw_index + i) Then pw_set = True
                 Next
             Case MON_PW.MPW_RTOTAL
-                pw_set = System.BitConverter.ToInt32(ActiveData(pw_index + 3).ByteValue, 0) <> 0
+                pw_set = password_set(pw_index + 3)
             Case MON_PW.MPW_RGTOTAL
-                pw_set = System.BitConverter.ToInt32(ActiveData(pw_index + 4).ByteValue, 0) <> 0
+                pw_set = password_set(pw_index + 4)
         End Select
         If pw_set Then
             WhichMonPW = monPW

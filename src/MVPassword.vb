@@ -291,7 +291,7 @@ Public Class MVPassword
 
             ' All four stored bytes of each slot are tested. Any non-zero byte makes the
             ' slot require a password.
-            If (System.BitConverter.ToInt32(ActiveData(dataindex).ByteValue, 0) <> 0) Then
+            If password_set(dataindex) Then
                 'Master password checking
                 PW1Flag = True
                 Me.txtPassword_1.Text = ""
@@ -304,7 +304,7 @@ Public Class MVPassword
                 Me.txtPassword_1.Enabled = False
             End If
             dataindex = dataindex + 1
-            If (System.BitConverter.ToInt32(ActiveData(dataindex).ByteValue, 0) <> 0) Then
+            If password_set(dataindex) Then
 
                 PW2Flag = True
                 Me.txtPassword_2.Text = ""
@@ -315,7 +315,7 @@ Public Class MVPassword
                 Me.txtPassword_2.Enabled = False
             End If
             dataindex = dataindex + 1
-            If (System.BitConverter.ToInt32(ActiveData(dataindex).ByteValue, 0) <> 0) Then
+            If password_set(dataindex) Then
 
                 PW3Flag = True
                 Me.txtPassword_3.Text = ""

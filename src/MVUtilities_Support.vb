@@ -423,6 +423,14 @@ Partial Module MVUtilities
         Return -1
     End Function
 
+    ''' <summary>
+    ''' A password slot holds a password when any of its four bytes is nonzero: the meter keeps it
+    ''' as a Single, whose low byte is 0 for a whole number such as 1234.
+    ''' </summary>
+    Public Function password_set(ByVal dataIndex As Integer) As Boolean
+        Return BitConverter.ToInt32(ActiveData(dataIndex).ByteValue, 0) <> 0
+    End Function
+
     Public Sub remove_control(ByRef frameControl As Control, ByRef tstControl As Control)
         Try
             frameControl.Controls.Remove(tstControl)
