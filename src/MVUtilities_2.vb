@@ -1147,8 +1147,9 @@ CompareStartStop:
                     '
                     locstr = "InputMode"
                     meterModelIndex = MVUtilities.get_dataframe_index(locstr)
-                    If (get_reg_map_ID(ActiveData(meterModelIndex).ByteValue(0)) = 34) Or _
-                    (get_reg_map_ID(ActiveData(meterModelIndex).ByteValue(0)) = 35) Then
+                    ' InputMode's high byte is the input type: 34 RTD and 35 TC are PD7000 inputs.
+                    If (ActiveData(meterModelIndex).ByteValue(1) = 34) Or _
+                    (ActiveData(meterModelIndex).ByteValue(1) = 35) Then
                         meterID = 7000
                     Else
                         meterID = 6000

@@ -230,6 +230,32 @@ Public Class ConfigureTests
                          End Try
                      End Sub)
     End Sub
+    ''' <summary>
+    ''' A configuration file without a model number (IntMeterType and MeterModelRes 0) is a PD7000
+    ''' file when its input type is RTD.
+    ''' </summary>
+    <Fact>
+    Public Sub A_file_without_model_number_and_an_RTD_input_loads_as_a_PD7000_file()
+        UiThread.Run(Sub()
+                         Dim mvp As String = Path.Combine(Path.GetTempPath(), "cfg" & Guid.NewGuid().ToString("N") & ".MVP")
+                         Try
+                             configure("PD7000", False)
+                             Array.Clear(ActiveData(get_dataframe_index("IntMeterType")).ByteValue, 0, 2)
+                             ActiveData(get_dataframe_index("MeterModelRes")).ByteValue(0) = 0
+                             ActiveData(get_dataframe_index("InputMode")).ByteValue(1) = 34
+                             Using accept_file_dialog("Save Meter Config File", mvp)
+                                 Config.SaveConfigurationToolStripMenuItem.PerformClick()
+                             End Using
+                             Using accept_file_dialog("Read Meter Config File", mvp)
+                                 Config.ReadConfigFileToolStripMenuItem.PerformClick()
+                             End Using
+                             Assert.Equal("Meter data loaded from file", Config.txtConfigStatus.Text)
+                         Finally
+                             finish()
+                             File.Delete(mvp)
+                         End Try
+                     End Sub)
+    End Sub
     <Fact>
     Public Sub Menus_Connection_Monitor_About_and_Change_Meter_Type_show_their_screens()
         with_meter(Sub()
