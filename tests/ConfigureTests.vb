@@ -428,15 +428,15 @@ Public Class ConfigureTests
     End Sub
 
     ''' <summary>
-    ''' Waits for the program's main window other than the given one: the largest shown window with
-    ''' its title.
+    ''' Waits for the program's main window other than the given one: the largest shown top-level
+    ''' window with its title (the start screen's label with the same text is a child window).
     ''' </summary>
     Private Shared Function main_window(ByVal notThis As String) As String
         Dim best As String = ""
         Dim area, bestArea As Integer
         For n As Integer = 1 To 200
             bestArea = 0
-            For Each w As String In xdotool("search --onlyvisible --name ""^" & MVPAppName & "$""").Split(CChar(vbLf))
+            For Each w As String In xdotool("search --maxdepth 1 --onlyvisible --name ""^" & MVPAppName & "$""").Split(CChar(vbLf))
                 If w = "" Then Continue For
                 Dim g() As String = xdotool("getwindowgeometry --shell " & w).Split(CChar(vbLf))
                 area = CInt(g(3).Substring(6)) * CInt(g(4).Substring(7))
